@@ -1,0 +1,4 @@
+Partial Public Class FormMain
+    Inherits Form
+
+End Class

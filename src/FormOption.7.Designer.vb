@@ -1,0 +1,54 @@
+Partial Class FormOption
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckAlarm As CheckBox
+    Friend WithEvents ButtonBrowseView As Button
+    Friend WithEvents RadioAction_0 As RadioButton
+    Friend WithEvents label9 As Label
+    Friend WithEvents PictureSideBarTaskAdd As PictureBox
+    Friend WithEvents GroupContextMenu As GroupBox
+    Friend WithEvents CheckContextMenu As CheckBox
+    Friend WithEvents TabPageTask As TabPage
+    Friend WithEvents LinkLabelUrl As LinkLabel
+    Friend WithEvents ButtonRegist As Button
+    Friend WithEvents ButtonRemove As Button
+    Friend WithEvents ButtonRegistCancel As Button
+    Friend WithEvents GroupAction As GroupBox
+    Friend WithEvents GroupChoice As GroupBox
+    Friend WithEvents GroupQuant As GroupBox
+    Friend WithEvents GroupInterval As GroupBox
+    Friend WithEvents GroupCond As GroupBox
+    Friend WithEvents LabelPriceAmazon As Label
+    Friend WithEvents LabelAvailability As Label
+    Friend WithEvents ButtonBrowse As Button
+    Friend WithEvents LabelSite As Label
+    Friend WithEvents PictureSite As PictureBox
+    Friend WithEvents TabPageAccount As TabPage
+    Friend WithEvents PictureSideBarAccount As PictureBox
+    Friend WithEvents TabSite As TabControl
+    Friend WithEvents tpSEVEN As TabPage
+    Friend WithEvents LabelTimeOutUnit As Label
+    Friend WithEvents Horizon_TimeOut_0 As Label
+    Friend WithEvents UpDownTimeOut_Seven As NumericUpDown
+    Friend WithEvents TextTestPage_Seven As TextBox
+    Friend WithEvents HorizonTest_0 As Label
+    Friend WithEvents TextSevenPW As TextBox
+    Friend WithEvents TextSevenUserID As TextBox
+    Friend WithEvents tpRAKUTEN As TabPage
+    Friend WithEvents CheckRakutenExt As CheckBox
+    Friend WithEvents PictureOrderTest_Rakuten As PictureBox
+    Friend WithEvents Label48 As Label
+    Friend WithEvents Label47 As Label
+    Friend WithEvents Label46 As Label
+    Friend WithEvents UpDownTimeOut_Rakuten As NumericUpDown
+    Friend WithEvents Label44 As Label
+    Friend WithEvents PictureBox9 As PictureBox
+    Friend WithEvents ButtonOrderTest_Rakuten As Button
+    Friend WithEvents ButtonCheckLogin_Rakuten As Button
+    Friend WithEvents ButtonLookCart_Rakuten As Button
+    Friend WithEvents Label45 As Label
+    Friend WithEvents TextTestPage_Rakuten As TextBox
+    Friend WithEvents ButtonBrowseTestPage_Rakuten As Button
+    Friend WithEvents PictureOrderTest_RakutenBooks As PictureBox
+    Friend WithEvents Label43 As Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class FormOption
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonBrowser_4 As Button
+    Friend WithEvents ButtonBrowser_3 As Button
+    Friend WithEvents ButtonBrowser_2 As Button
+    Friend WithEvents LabelAlarm As Label
+    Friend WithEvents LabelBrowser As Label
+    Friend WithEvents TextBrowser As TextBox
+    Friend WithEvents ButtonBrowser_0 As Button
+    Friend WithEvents ButtonPlayAlarmNotify As Button
+    Friend WithEvents ButtonSoundPathNotify As Button
+    Friend WithEvents ButtonBrowserLaunch As Button
+    Friend WithEvents ButtonBrowserPath As Button
+    Friend WithEvents ButtonOK_0 As Button
+    Friend WithEvents ButtonCancel_0 As Button
+    Friend WithEvents ButtonApply_0 As Button
+    Friend WithEvents PictureSideBarOption As PictureBox
+    Friend WithEvents TabPageNetwork As TabPage
+    Friend WithEvents GroupMail As GroupBox
+    Friend WithEvents labelMailPort As Label
+    Friend WithEvents TextMailPort As TextBox
+    Friend WithEvents labelMailTimeOut As Label
+    Friend WithEvents UpDownMailTimeOut As NumericUpDown
+    Friend WithEvents PictureHelp_SendMail As PictureBox
+    Friend WithEvents ButtonTestSendMail As Button
+    Friend WithEvents CheckReportMail As CheckBox
+    Friend WithEvents GroupAuth As GroupBox
+    Friend WithEvents ComboAuth As ComboBox
+    Friend WithEvents LabelAuthAccount As Label
+    Friend WithEvents TextAuthAccount As TextBox
+    Friend WithEvents LabelAuthPassword As Label
+    Friend WithEvents TextAuthPassword As TextBox
+    Friend WithEvents TextMailFrAddress As TextBox
+    Friend WithEvents LabelMailFrAddress As Label
+    Friend WithEvents TextMailToAddress As TextBox
+    Friend WithEvents LabelMailToAddress As Label
+    Friend WithEvents TextMailSMTP As TextBox
+    Friend WithEvents LabelMailSMTP As Label
+    Friend WithEvents GroupProxyUse As GroupBox
+    Friend WithEvents PictureHelp_ProxyServer As PictureBox
+    Friend WithEvents LabelProxyComment As Label
+    Friend WithEvents ButtonGetProxyIE As Button
+    Friend WithEvents ButtonGoProxySearch As Button
+    Friend WithEvents LabelWarning As Label
+    Friend WithEvents TextProxyPort As TextBox
+    Friend WithEvents LabelProxyPort As Label
+    Friend WithEvents TextProxyAdrs As TextBox
+    Friend WithEvents LabelProxyAdrs As Label
+    Friend WithEvents CheckProxyUse As CheckBox
+    Friend WithEvents ButtonCancel_1 As Button
+End Class
