@@ -81,13 +81,13 @@ Module Access
 
 
                 ' 在庫状態アイコンの設定
-                FormMain.PictureAvailability.Image = FormMain.ImageListAvailability.Images.Item(If(.Availability = Order.STOCK.AVAILABLE, "POSSIBLE", "IMPOSSIBLE"))
+                FormMain.PictureAvailability.Image = FormMain.ImageListAvailability.Images.Item(If(.Availability = Order.STOCK.ORDER_POSSIBLE, "POSSIBLE", "IMPOSSIBLE"))
 
-                FormMain.ToolTipMain.SetToolTip(FormMain.PictureAvailability, If(.Availability = Order.STOCK.AVAILABLE, STR_POSSIBLE, STR_IMPOSSIBLE))
+                FormMain.ToolTipMain.SetToolTip(FormMain.PictureAvailability, If(.Availability = Order.STOCK.ORDER_POSSIBLE, STR_POSSIBLE, STR_IMPOSSIBLE))
 
 
                 ' 在庫状況の設定
-                If .Availability = Order.STOCK.AVAILABLE Then
+                If .Availability = Order.STOCK.ORDER_POSSIBLE Then
                     FormMain.LabelComment.Text = "ただいま、サイトで注文可能です。"
                 Else
                     FormMain.LabelComment.Text = "現在注文できません。タスク登録しましょう。"

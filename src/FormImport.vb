@@ -148,11 +148,11 @@ Public Class FormImport
 
             Select Case CsvData(CCOL_ACTION, i + 1)
                 Case "メッセージ表示"
-                    NewTask.Action = ACTION.MSGBOX
+                    NewTask.Action = ACTION.MESSAGE
                 Case "メール送信"
                     NewTask.Action = ACTION.MAIL
                 Case "全自動注文"
-                    NewTask.Action = ACTION.ORDER
+                    NewTask.Action = ACTION.AUTO
                 Case Else
                     PrintCsvError(i, "動作は""メッセージ表示""か、""メール送信""か、""全自動注文""で指定してください。")
                     hErr = True

@@ -504,7 +504,8 @@ Partial Public Class FormMain
         ' Assigning Text here raises TextChanged again whenever the corrected text differs, so
         ' CorrectSecurityCode must return its input unchanged once it is corrected, or this
         ' handler keeps re-entering.
-        TsComboSearch.Text = CorrectSecurityCode(TsComboSearch.Text)        'システム依存文字をコードレベルで糾す。
+        Dim Txt As String = CorrectSecurityCode(TsComboSearch.Text)        'システム依存文字をコードレベルで糾す。
+        If Txt <> TsComboSearch.Text Then TsComboSearch.Text = Txt
     End Sub
 
     '************************************************************************************************************************

@@ -82,20 +82,20 @@ Public Class FormMulti
 				' The folder name is also the executable name, so it must be a valid file name.
 				Folder = TextPath.Text & "\" & .Folder
 				MakeFolder(Folder)
-				File_Delete(Folder & "\*.exe")
-				File_CopyToFolder(AppPath & "\TalveBex.exe", Folder & "\")
+				MyFil.Delete(Folder & "\*.exe")
+				MyFil.CopyToFolder(AppPath & "\TalveBex.exe", Folder & "\")
 				' File.Move throws if the target name already exists, so a rerun depends on the
 				' .exe files being deleted above.
 				File.Move(Folder & "\TalveBex.exe", Folder & "\" & .Folder & ".exe")
-				File_CopyToFolder(AppPath & "\*.dll", Folder & "\")
+				MyFil.CopyToFolder(AppPath & "\*.dll", Folder & "\")
 				WriteText(Folder & "\SaveHere.INI", "", Nothing)
 				' SYSTEM.INI and TaskList.DAT are copied only when absent, so a rerun keeps each
 				' copy's own settings while the executable and DLLs are replaced.
 				If Not File.Exists(Folder & "\SYSTEM.INI") Then
-					File_CopyToFolder(DataPath & "\SYSTEM.INI", Folder & "\")
+					MyFil.CopyToFolder(DataPath & "\SYSTEM.INI", Folder & "\")
 				End If
 				If Not File.Exists(Folder & "\TaskList.DAT") Then
-					File_CopyToFolder(DataPath & "\TaskList.DAT", Folder & "\")
+					MyFil.CopyToFolder(DataPath & "\TaskList.DAT", Folder & "\")
 				End If
 				MakeShortCut(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\" & .ShortCutFileName & ".Lnk", _
 							Folder & "\" & .Folder & ".exe", _

@@ -180,16 +180,16 @@ Partial Public Class FormOption
         'オムニ７
         TextSevenUserID.Text = OptSevenUserID
         TextSevenPW.Text = OptSevenPW
-        TextTestPage(Site.CONTROL_INDEX.SEVEN).Text = OptSevenTestPage
+        TextTestPage(TalveBex.Site.CONTROL_INDEX.SEVEN).Text = OptSevenTestPage
         ' Timeouts are stored in milliseconds and shown in whole seconds, with a floor of 15 s.
         ' For example, 8000 shows 15 and 42500 shows 42, because \ truncates. The result must lie
         ' within the control's Minimum..Maximum, or setting Value throws.
-        UpDownTimeOut(Site.CONTROL_INDEX.SEVEN).Value = Math.Max(15000, OptSevenTimeOut) \ 1000
+        UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.SEVEN).Value = Math.Max(15000, OptSevenTimeOut) \ 1000
         ' SelectedIndex must be -1 or a valid item index, or ComboBox throws. The same holds for
         ' the other method combos.
         ComboMethod_Seven.SelectedIndex = OptSevenMethod
         CheckSevenCartEmpty.Checked = OptSevenCartEmpty
-        Call Schedule.Disp_ScheduleButtonIcon(Site.CONTROL_INDEX.SEVEN)
+        Call Schedule.Disp_ScheduleButtonIcon(TalveBex.Site.CONTROL_INDEX.SEVEN)
 
         '楽天
         TextRakutenUserID.Text = OptRakutenUserID
@@ -201,28 +201,28 @@ Partial Public Class FormOption
         Next
         TextRakutenFreeText.Text = OptRakutenFreeText
         CheckRakutenExt.Checked = OptRakutenExt
-        TextTestPage(Site.CONTROL_INDEX.RAKUTEN_BOOKS).Text = OptRakutenBooksTestPage
-        TextTestPage(Site.CONTROL_INDEX.RAKUTEN_ICHIBA).Text = OptRakutenIchibaTestPage
-        TextTestPage(Site.CONTROL_INDEX.RAKUTEN_BIC).Text = OptRakutenBicTestPage
+        TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS).Text = OptRakutenBooksTestPage
+        TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_ICHIBA).Text = OptRakutenIchibaTestPage
+        TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BIC).Text = OptRakutenBicTestPage
         ' One stored timeout is written only to the books-site control. The other two sites'
         ' controls are not set in this method. The 15 s floor and the truncation match the block
         ' above.
-        UpDownTimeOut(Site.CONTROL_INDEX.RAKUTEN_BOOKS).Value = Math.Max(15000, OptRakutenTimeOut) \ 1000
+        UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS).Value = Math.Max(15000, OptRakutenTimeOut) \ 1000
         ComboMethod_Rakuten.SelectedIndex = OptRakutenMethod
         CheckRakutenCartEmpty.Checked = OptRakutenCartEmpty
-        Call Schedule.Disp_ScheduleButtonIcon(Site.CONTROL_INDEX.RAKUTEN_BOOKS)
-        Call Schedule.Disp_ScheduleButtonIcon(Site.CONTROL_INDEX.RAKUTEN_ICHIBA)
-        Call Schedule.Disp_ScheduleButtonIcon(Site.CONTROL_INDEX.RAKUTEN_BIC)
+        Call Schedule.Disp_ScheduleButtonIcon(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS)
+        Call Schedule.Disp_ScheduleButtonIcon(TalveBex.Site.CONTROL_INDEX.RAKUTEN_ICHIBA)
+        Call Schedule.Disp_ScheduleButtonIcon(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BIC)
 
         'Amazon
         TextAmazonEMail.Text = OptAmazonEMail
         TextAmazonPW.Text = OptAmazonPW
         CheckAmazonExt.Checked = OptAmazonExt
-        TextTestPage(Site.CONTROL_INDEX.AMAZON).Text = OptAmazonTestPage
+        TextTestPage(TalveBex.Site.CONTROL_INDEX.AMAZON).Text = OptAmazonTestPage
         ' This one goes through Text and has a 10 s floor, so 5000 shows 10 and 25900 shows 25.
-        UpDownTimeOut(Site.CONTROL_INDEX.AMAZON).Text = CStr(Math.Max(10000, OptAmazonTimeOut) \ 1000)
+        UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.AMAZON).Text = CStr(Math.Max(10000, OptAmazonTimeOut) \ 1000)
         ComboMethod_Amazon.SelectedIndex = OptAmazonMethod
-        Call Schedule.Disp_ScheduleButtonIcon(Site.CONTROL_INDEX.AMAZON)
+        Call Schedule.Disp_ScheduleButtonIcon(TalveBex.Site.CONTROL_INDEX.AMAZON)
 
         'その他のサイト
         TextTestPage_BicCamera.Text = OptBicTestPage

@@ -230,7 +230,7 @@ Partial Public Class FormOption
         ' equal.
         If Site_GetSpecification(3, Url) = True Then
             '在庫があるか
-            If DataAmzn(3).Availability = ProductAvailability.InStock Then
+            If DataAmzn(3).Availability = Order.STOCK.ORDER_POSSIBLE Then
                 'OK
             Else
                 MsgBox("このURLは、在庫がないため注文テストに使用できません。在庫がある商品のページをご利用下さい。", MsgBoxStyle.Exclamation)
@@ -400,7 +400,7 @@ Partial Public Class FormOption
         Dim Token As Integer = 1
         SiteName = MidToken(Token, ToolTipOption.GetToolTip(ButtonBrowseTestPage(ButtonIndex)), , "の")
 
-        SiteIndex = Site.SiteGet_Index(SiteName)
+        SiteIndex = TalveBex.Site.SiteGet_Index(SiteName)
         ' When Shift is held, the typed test URL replaces the fixed shop URL, and the jump skips
         ' the Select below.
         If CheckKeyPress(Keys.Shift) = True Then

@@ -21,7 +21,7 @@ Partial Public Class FormOption
 
         ' Set before Close so it is already True when the closing events run.
         IsRemove = True
-        Dim i As Integer = Order_ListGetNumber(Site.DataSite(DataAmzn(1).SiteIndex).Name, DataAmzn(1).DetailPageURL)
+        Dim i As Integer = Order_ListGetNumber(TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).Name, DataAmzn(1).DetailPageURL)
         If i <> -1 Then Call Order.Order_ListRemove(i, True)
 
         Me.Close()
@@ -163,7 +163,7 @@ Partial Public Class FormOption
         OptSevenTestPage = Trim(TextTestPage(0).Text)
         ' The timeout is computed by SiteOrder.Adjust_Timeout for this site's control index, not
         ' read from a text box here.
-        OptSevenTimeOut = SiteOrder.Adjust_Timeout(Site.CONTROL_INDEX.SEVEN)
+        OptSevenTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.SEVEN)
         OptSevenMethod = ComboMethod_Seven.SelectedIndex
         OptSevenCartEmpty = CheckSevenCartEmpty.Checked
 
@@ -181,7 +181,7 @@ Partial Public Class FormOption
         OptRakutenIchibaTestPage = Trim(TextTestPage(2).Text)
         OptRakutenBicTestPage = Trim(TextTestPage(3).Text)
         ' All three Rakuten test pages share one timeout, taken from the RAKUTEN_BOOKS index.
-        OptRakutenTimeOut = SiteOrder.Adjust_Timeout(Site.CONTROL_INDEX.RAKUTEN_BOOKS)
+        OptRakutenTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS)
         OptRakutenMethod = ComboMethod_Rakuten.SelectedIndex
         OptRakutenCartEmpty = CheckRakutenCartEmpty.Checked
 
@@ -189,7 +189,7 @@ Partial Public Class FormOption
         OptAmazonPW = Trim(TextAmazonPW.Text)
         OptAmazonExt = CheckAmazonExt.Checked
         OptAmazonTestPage = Trim(TextTestPage(4).Text)
-        OptAmazonTimeOut = SiteOrder.Adjust_Timeout(Site.CONTROL_INDEX.AMAZON)
+        OptAmazonTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.AMAZON)
         OptAmazonMethod = ComboMethod_Amazon.SelectedIndex
 
         OptBicTestPage = Trim(TextTestPage_BicCamera.Text)
@@ -424,15 +424,15 @@ Partial Public Class FormOption
                 ButtonToSetAccount.Enabled = True
                 PictureToSetAccount.Visible = True
                 ' The quantity and times inputs are enabled only as far as the site's flags allow.
-                If Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Or Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
+                If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Or TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
                     GroupQuant.Enabled = True
                     LabelTotal.Enabled = True
-                    If Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Then
+                    If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Then
                         UpDownQuant.Enabled = True
                         UpDownQuant.Enabled = True
                         LabelQuant.Enabled = True
                     End If
-                    If Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
+                    If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
                         UpDownTimes.Enabled = True
                         UpDownTimes.Enabled = True
                         LabelTimes.Enabled = True
@@ -509,7 +509,7 @@ Partial Public Class FormOption
 
         ' Sites are matched by their literal names. Any other site switches to the account tab
         ' without choosing a site page.
-        Select Case Site.DataSite(DataAmzn(1).SiteIndex).Name
+        Select Case TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).Name
             Case "オムニ７"
                 TabSite.SelectedTab = tpSEVEN
                 TextSevenUserID.Focus()

@@ -523,6 +523,34 @@ L0:
     ''' An Ofs past the last item returns -1. An empty Txt splits into one empty item, so ss ""
     ''' matches at 0.
     ''' </summary>
+    '"T"・"F" を & | ( ) で結んだ式を評価する（& が | より先）
+    Private Function Compare(Expr As String) As Boolean
+        Dim Pos As Integer = 1
+        Return CompareOr(Expr, Pos)
+    End Function
+    Private Function CompareOr(Expr As String, ByRef Pos As Integer) As Boolean
+        Dim Ret As Boolean = CompareAnd(Expr, Pos)
+        Do While Mid(Expr, Pos, 1) = "|"
+            Pos += 1
+            Ret = CompareAnd(Expr, Pos) Or Ret
+        Loop
+        Return Ret
+    End Function
+    Private Function CompareAnd(Expr As String, ByRef Pos As Integer) As Boolean
+        Dim Ret As Boolean = CompareTerm(Expr, Pos)
+        Do While Mid(Expr, Pos, 1) = "&"
+            Pos += 1
+            Ret = CompareTerm(Expr, Pos) And Ret
+        Loop
+        Return Ret
+    End Function
+    Private Function CompareTerm(Expr As String, ByRef Pos As Integer) As Boolean
+        Dim Ch As String = Mid(Expr, Pos, 1)
+        Pos += 1
+        If Ch <> "(" Then Return Ch = "T"
+        CompareTerm = CompareOr(Expr, Pos)
+        If Mid(Expr, Pos, 1) = ")" Then Pos += 1
+    End Function
     Public Function HaveText(ByRef Txt As String, ByVal ss As String, Optional ByVal Dlm As String = ",", Optional ByVal Ofs As Integer = 0) As Long
         'テキストを配列にスプリット
         Dim w() As String = Split(Txt, Dlm)

@@ -12,6 +12,10 @@ Module MyReg
 	Public Const HKEY_USERS As UInt32 = &H80000003UI
 	Public Const HKEY_CURRENT_CONFIG As UInt32 = &H80000005UI
 	Public Const HKEY_DYN_DATA As UInt32 = &H80000006UI
+	Public Enum MYREGHK As UInt32
+		MYHKEY_CURRENT_USER = HKEY_CURRENT_USER
+		MYHKEY_LOCAL_MACHINE = HKEY_LOCAL_MACHINE
+	End Enum
 	
 	''' <summary>
 	''' The CONTEXT_MENU_ bits are OR-ed into the "Contexts" value, e.g. DEFAULT Or ANCHOR =

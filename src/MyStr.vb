@@ -739,6 +739,8 @@ lbContinue:
 
         HALF = HALF_NUMBER Or HALF_ALPHABET_CAPITAL Or HALF_ALPHABET_SMALL Or HALF_KATAKANA Or HALF_OTHER
         FULL = HIRAGANA Or KATAKANA Or NUMBER Or ALPHABET_CAPITAL Or ALPHABET_SMALL
+        '数字・ラテン・半角記号以外（これを含む文字列を除くためのマスク）
+        NUM_ALP_KIGOU = FULL Or HALF_KATAKANA Or MARK Or OTHER
     End Enum
     Public Function Check_MojiType(St As String) As ENUM_MOJI_TYPE
         Select Case AscW(St)

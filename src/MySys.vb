@@ -80,6 +80,10 @@ Module MySys
         ' gives 6; callers compare only against 10.
         Windows_GetVersionCode = CInt(CStr(Major) + "." + CStr(Minor))
     End Function
+    '表示言語の主言語ID（17＝日本語）
+    Public Function Windows_GetLanguageID() As Integer
+        Return Globalization.CultureInfo.CurrentUICulture.LCID And &H3FF
+    End Function
     Public Sub Windows_MonitorPower(Flg As Boolean)
         Dim FmOnOff As Integer
         FmOnOff = If(Flg, 1, 0)

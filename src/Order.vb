@@ -200,7 +200,7 @@ Module Order
                             On Error Resume Next
                         End If
 
-                        If DataAmzn(OPT_TEMP).Availability = ITEM_STATUS.STOCK.ORDER_POSSIBLE Then ' 在庫あり
+                        If DataAmzn(OPT_TEMP).Availability = STOCK.ORDER_POSSIBLE Then ' 在庫あり
 
                             Dim CheckPriceString As String = RemoveNotNumeric(DataAmzn(OPT_TEMP).Price)
                             Dim CheckPrice As Decimal = If(IsNumeric(CheckPriceString), CDec(CheckPriceString), Decimal.MaxValue)
@@ -737,7 +737,7 @@ Module Order
             Dim RowVer(3) As Byte
 
             FileCheck.Read(RowCheck, 0, 12)
-            If System.Text.Encoding.GetEncoding(932).GetString(RowCheck) = "TalveBex" Then
+            If System.Text.Encoding.GetEncoding(932).GetString(RowCheck).TrimEnd(Chr(0)) = "TalveBex" Then
 
                 FileCheck.Read(RowVer, 0, 4)
                 Dim VerNum As Long = (RowVer(0) * 1000000) + (RowVer(1) * 10000) + (RowVer(2) * 100) + RowVer(3)
@@ -832,7 +832,7 @@ ErrorHandle:
             Dim RowCheck(11) As Byte
             Dim RowVer(3) As Byte
 
-            RowCheck = System.Text.Encoding.GetEncoding(932).GetBytes("TalveBex")
+            System.Text.Encoding.GetEncoding(932).GetBytes("TalveBex").CopyTo(RowCheck, 0)
             RowVer(0) = My.Application.Info.Version.Major
             RowVer(1) = My.Application.Info.Version.Minor
             RowVer(2) = My.Application.Info.Version.Build

@@ -12,6 +12,11 @@ Module Site
     ''' </summary>
     Public Const LEAST_INTERVAL_SECOND = 10   '最低でもあける秒数
 
+    ' Access.DataAmzn の使い道ごとのスロット番号
+    Public Const OPT_HUMAN As Integer = Access.SLOT.PICK   '画面で見ている商品
+    Public Const OPT_CHECK As Integer = Access.SLOT.REGS   'タスク登録・編集
+    Public Const OPT_TEMP As Integer = Access.SLOT.TASK    '巡回
+
     ' セブンイレブンのURL
     Public Const URL_SEVEN_LOGIN As String = "https://www.omni7.jp/account/login/?sitecd=0000"
     Public Const URL_SEVEN_LOGOUT As String = "https://www.7netshopping.jp/secure.pl?l=https://www.7netshopping.jp/all/"

@@ -450,6 +450,63 @@ JmpErr: '-------- エラー発生 --------
     End Function
 
     ''' <summary>
+    ''' Runs the Yahoo!ショッピング flow: sign in, open the item page, wait for its cart button
+    ''' and push it. A test run stops there.
+    ''' </summary>
+    Public Function AutoOrder_Yahoo(ByVal Url As String, ByVal Quant As Integer, ByVal Choice As String, ByRef Cause As String, Optional ByVal FlgTst As Boolean = False) As Boolean
+        Dim ObjIE As WebBrowser
+        Dim ObjDoc As HtmlDocument
+        Dim ObjElement As HtmlElement, ObjSel As HtmlElement
+        Dim OldURL As String
+        Dim TimeOut As Integer = 1000
+        Dim r As String
+        Cause = ""
+        If FlgTst Then
+            ObjIE = FormOption.WebTest
+        Else
+            ObjIE = FormDebug.WebOrder
+        End If
+        If IsDbg Then Spread_Window(FlgTst)
+        If Not IsDbg Then On Error GoTo JmpErr
+        PrintC("//========" & vbTab & "YAHOO AUTO ORDER", True)
+
+        If Not SiteLogin_Yahoo(ObjIE, Cause, OptYahooUserID, OptYahooPW, TimeOut) Then
+            If Cause = "" Then Cause = "ログインに失敗しました。"
+            Return False
+        End If
+
+        ObjIE.Navigate(Url)
+        r = Access.Aws_OrderWaitAndGetHTML_forYahooItemPage(ObjIE)
+        ObjDoc = ObjIE.Document
+        ObjSel = GetElementByNameWait(ObjDoc, "num", 0, TimeOut)
+        If ObjSel IsNot Nothing Then
+            ObjSel.SetAttribute("Value", Quant)
+            PrintC("o set quant = " & Trim(ObjSel.GetAttribute("Value")), True)
+        End If
+        ObjElement = GetElementByTagAlt(ObjDoc, "INPUT", "カートに入れる")
+        If ObjElement Is Nothing Then ObjElement = GetElementByClass(ObjDoc, "elCartButton elButton")
+        If ObjElement Is Nothing Then
+            Cause = "在庫がありません。"
+            PrintC("x Failure not stock", True)
+            Return False
+        End If
+        OldURL = ObjIE.Url.ToString
+        ObjElement.InvokeMember("Click")
+        PrintC("o push cart button", True)
+        r = OrderWaitShift(ObjIE, OldURL, TimeOut)
+
+        AutoOrder_Yahoo = True
+        PrintC("o Success auto order", True)
+        Exit Function
+
+JmpErr: '-------- エラー発生 --------
+        PrintC("x Failure error trap", True)
+        Cause = "トラップエラー"
+        Return False
+
+    End Function
+
+    ''' <summary>
     ''' Signs in to Yahoo! JAPAN in the given browser. FlgOut logs out first, and FlgDsp = False
     ''' expects the caller to have loaded the login page already. A trapped error returns False
     ''' without setting Cause.
