@@ -57,7 +57,7 @@ Partial Public Class FormOption
         ' Adding the frame width back makes the client area as wide as Panel1, less 3 pixels. With
         ' Panel1 at 500 and DeltaX at 16, Width becomes 513 and the client area 497. DeltaX has to
         ' be read before Width changes.
-        Me.Width = SplitContainerOption.Panel1.Width + DeltaX - 3
+        Me.Width = SplitContainerOption.SplitterDistance + DeltaX - 3
     End Sub
 
 End Class

@@ -316,7 +316,8 @@ Partial Public Class FormOption
         Call MediaStop("")
 
         ' After this the instance is disposed and cannot be shown again, so each opening needs a
-        ' new FormOption.
+        ' new FormOption. The check timer is not among disposed components, so it is stopped here.
+        TimerCheckOption.Enabled = False
         Call Dispose()
     End Sub
 

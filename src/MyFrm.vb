@@ -33,9 +33,9 @@ Module MyFrm
 	' Flg True: the newer Windows UI fonts first. Both fall back to the fonts of other systems.
 	Private ReadOnly FONT_UI_STANDARD() As String = {"MS UI Gothic", "Meiryo UI", "Yu Gothic UI", "メイリオ", "Meiryo"}
 	Private ReadOnly FONT_UI_MODERN() As String = {"Meiryo UI", "Yu Gothic UI", "メイリオ", "Meiryo", "MS UI Gothic"}
-	Private ReadOnly FONT_UI_OTHER() As String = {"Noto Sans CJK JP", "Noto Sans JP", "IPAPGothic", "IPAexGothic", "TakaoPGothic", "VL PGothic", "Hiragino Sans", "Osaka"}
+	Private ReadOnly FONT_UI_OTHER() As String = {"IPAPGothic", "IPAexGothic", "Noto Sans CJK JP", "Noto Sans JP", "TakaoPGothic", "VL PGothic", "Hiragino Sans", "Osaka"}
 	' Windows gives localized names, so both spellings of MS Gothic are listed.
-	Private ReadOnly FONT_MONO() As String = {"MS Gothic", "ＭＳ ゴシック", "Noto Sans Mono CJK JP", "IPAGothic", "TakaoGothic", "VL Gothic", "Osaka－等幅", "Consolas", "DejaVu Sans Mono"}
+	Private ReadOnly FONT_MONO() As String = {"MS Gothic", "ＭＳ ゴシック", "IPAGothic", "Noto Sans Mono CJK JP", "TakaoGothic", "VL Gothic", "Osaka－等幅", "Consolas", "DejaVu Sans Mono"}
 
 #Region "フォント"
 	''' <summary>

@@ -5,7 +5,9 @@ Module StartUp
 		Dim r, s, t, b As String
 		InitCommon(1)
 		' The count includes this process, so more than one means another copy is running.
-		If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
+		' Under Mono the other copies are named after their host (mono-sgen), with this exe in their command line.
+		Dim Hosts() As Process = Array.FindAll(Process.GetProcessesByName("mono-sgen"), Function(p) p.Id <> Process.GetCurrentProcess.Id AndAlso IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains(Process.GetCurrentProcess.ProcessName & ".exe"))
+		If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length + Hosts.Length > 1 Then
 			If CommandLine_CheckAccord("/context") <> "" Then
 				r = AppPath & "\TalveBex.exe"
 				s = "TALVEBEX *"
