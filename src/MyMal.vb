@@ -14,8 +14,7 @@ Module MyMal
 	'　Sub	Mail_SplitCommandLine(CmdLine, Address, AuthAccount, AuthPassword, AuthMethod)
 	'
 	'　送信元文字列 ([OPTION] MAIL ADDRESS FROM) = アドレス|アカウント|パスワード|認証方式
-	'　空の末尾項目は書かない(アドレスだけならアドレスそのもの)。項目内の % | CR LF と、
-	'　全体の両端の空白・TAB・引用符は %XX にする(INI の読み書きで消えないように)。
+	'　認証無しならアドレスだけ。項目内の % と | は %XX にする。
 	'*********************************************************
 
 	Private Const MAIL_SEP As String = "|"
@@ -97,43 +96,24 @@ Module MyMal
 #Region "送信元文字列"
 	''' <summary>
 	''' Joins the sender address with the auth account, password and method into the one string
-	''' stored as [OPTION] MAIL ADDRESS FROM. The method is kept as "", "LOGIN", "CRAM-MD5" or
-	''' "PLAIN"; any other text (the combo's "認証無し") means no auth, and then account and
-	''' password are not kept. An address alone comes back unchanged.
+	''' stored as [OPTION] MAIL ADDRESS FROM. The method is kept as "LOGIN", "CRAM-MD5" or "PLAIN";
+	''' any other text (the combo's "認証無し") means no auth, and then only the address is kept.
 	''' </summary>
 	Public Function Mail_JoinCommandLine(Address As String, AuthAccount As String, AuthPassword As String, AuthMethod As String) As String
 		Dim Mth As SmtpAuthMethod = ToAuthMethod(AuthMethod)
-		If Mth = SmtpAuthMethod.None Then AuthAccount = "" : AuthPassword = ""
-
-		Dim Fld() As String = {Escape(Address), Escape(AuthAccount), Escape(AuthPassword), AuthMethodText(Mth)}
-		Dim N As Integer = UBound(Fld)
-		While N > 0 AndAlso Fld(N) = ""                 '空の末尾項目は書かない
-			N -= 1
-		End While
-		Dim Ret As String = String.Join(MAIL_SEP, Fld, 0, N + 1)
-
-		' INI の読み書き(と Program の Trim)で消える両端の空白・TAB と、両端の引用符
-		Dim Hd As Integer = Ret.Length - Ret.TrimStart(" "c, ControlChars.Tab).Length
-		Dim Tl As Integer = Ret.Length - Ret.TrimEnd(" "c, ControlChars.Tab).Length
-		If Hd + Tl > 0 AndAlso Hd < Ret.Length Then
-			Ret = EscapeBlank(Ret.Substring(0, Hd)) & Ret.Substring(Hd, Ret.Length - Hd - Tl) & EscapeBlank(Ret.Substring(Ret.Length - Tl))
-		ElseIf Hd > 0 Then
-			Ret = EscapeBlank(Ret)
-		End If
-		If Ret.Length >= 2 AndAlso Ret.StartsWith("""") AndAlso Ret.EndsWith("""") Then Ret = "%22" & Ret.Substring(1)
-		Return Ret
+		If Mth = SmtpAuthMethod.None Then Return Escape(Address)
+		Return String.Join(MAIL_SEP, {Escape(Address), Escape(AuthAccount), Escape(AuthPassword), AuthMethodText(Mth)})
 	End Function
 
 	''' <summary>
-	''' Splits a string made by Mail_JoinCommandLine back into its parts. Missing parts are "";
-	''' AuthMethod comes back as "", "LOGIN", "CRAM-MD5" or "PLAIN".
+	''' Splits a string made by Mail_JoinCommandLine back into its parts. Missing parts are "".
 	''' </summary>
 	Public Sub Mail_SplitCommandLine(CmdLine As String, ByRef Address As String, ByRef AuthAccount As String, ByRef AuthPassword As String, ByRef AuthMethod As String)
 		Dim Fld() As String = Split(If(CmdLine, ""), MAIL_SEP)
 		Address = Unescape(Fld(0))
 		AuthAccount = If(UBound(Fld) >= 1, Unescape(Fld(1)), "")
 		AuthPassword = If(UBound(Fld) >= 2, Unescape(Fld(2)), "")
-		AuthMethod = If(UBound(Fld) >= 3, AuthMethodText(ToAuthMethod(Unescape(Fld(3)))), "")
+		AuthMethod = If(UBound(Fld) >= 3, AuthMethodText(ToAuthMethod(Fld(3))), "")
 	End Sub
 
 	' 認証方式の文字列 → SmtpAuthMethod (大文字小文字は無視、不明は None)
@@ -156,36 +136,13 @@ Module MyMal
 		End Select
 	End Function
 
-	' 項目内の % | CR LF を %XX に
+	' 項目内の % と | を %XX に
 	Private Function Escape(Txt As String) As String
-		If Txt Is Nothing Then Return ""
-		Return Txt.Replace("%", "%25").Replace(MAIL_SEP, "%7C").Replace(vbCr, "%0D").Replace(vbLf, "%0A")
+		Return If(Txt, "").Replace("%", "%25").Replace(MAIL_SEP, "%7C")
 	End Function
 
-	' 両端の空白・TAB を %XX に
-	Private Function EscapeBlank(Txt As String) As String
-		Return Txt.Replace(" ", "%20").Replace(vbTab, "%09")
-	End Function
-
-	' Escape と Join の %XX を戻す。それ以外の % はそのまま(手書きのアドレスも壊さない)。
 	Private Function Unescape(Txt As String) As String
-		If Txt Is Nothing OrElse Txt.IndexOf("%"c) < 0 Then Return If(Txt, "")
-		Dim Sb As New System.Text.StringBuilder
-		Dim i As Integer = 0
-		While i < Txt.Length
-			Dim Cd As String = If(Txt(i) = "%"c AndAlso i + 2 < Txt.Length, UCase(Mid(Txt, i + 2, 2)), "")
-			Select Case Cd
-				Case "25" : Sb.Append("%"c) : i += 3
-				Case "7C" : Sb.Append("|"c) : i += 3
-				Case "09" : Sb.Append(vbTab) : i += 3
-				Case "0D" : Sb.Append(vbCr) : i += 3
-				Case "0A" : Sb.Append(vbLf) : i += 3
-				Case "20" : Sb.Append(" "c) : i += 3
-				Case "22" : Sb.Append(""""c) : i += 3
-				Case Else : Sb.Append(Txt(i)) : i += 1
-			End Select
-		End While
-		Return Sb.ToString()
+		Return Txt.Replace("%7C", MAIL_SEP).Replace("%25", "%")
 	End Function
 #End Region
 
