@@ -588,6 +588,9 @@ Partial Public Class FormMain
             '範囲が一致するか？
             If FlagMulti Then
                 GT.ContextMenuStrip = MenuTaskListRange
+                ' Mono's grid selects only the clicked row after this event, so the selection is put back afterwards.
+                Dim Sel() As Integer = GetSelectedRowsIndex(GT)
+                BeginInvoke(Sub() Array.ForEach(Sel, Sub(I) GT.Rows(I).Selected = True))
             Else
                 GT.ContextMenuStrip = MenuTaskList
             End If

@@ -89,7 +89,8 @@ Module MyCom
 		For N = 1 To UBound(Arg)
 			If LCase(Arg(N)) = LCase(Opt) Then
 				For M = N + 1 To UBound(Arg)
-					If Left(Trim(Arg(M)), 1) = "/" Then Exit For
+					' An existing file is a value even when it starts with "/" (an absolute path on Linux).
+					If Left(Trim(Arg(M)), 1) = "/" AndAlso Not IO.File.Exists(Arg(M)) Then Exit For
 					MyArr.AddStr(Prg, Arg(M))
 				Next
 				Return MyStr.StrExcludeDblQuart(Join(Prg, " "))

@@ -1605,6 +1605,8 @@ L7:
         Dim StrChoice As String
         Dim ObjCount As Integer
         ObjDoc = FormMain.WebMain.Document
+        ' No page in the browser (Mono's has no engine) reads as no option set, as an empty page would.
+        If ObjDoc Is Nothing Then Return "未設定"
         ObjCol = ObjDoc.All.GetElementsByName("choice")
 
         For Each ObjEleSingle As Object In ObjCol
