@@ -128,6 +128,7 @@ ExitHN:
         Dim Prc As System.Diagnostics.Process = New System.Diagnostics.Process()
 
         Try
+            FileName = FileName.Trim(""""c)   ' Mono's shell execute takes the quotes as part of the name
             Prc.StartInfo = New System.Diagnostics.ProcessStartInfo(FileName, Param)
             ' Shell execute lets FileName be a document, a URL or a protocol such as
             ' "microsoft-edge:", not only an executable.

@@ -620,7 +620,7 @@ Module Order
                 Body = Body + "商品ページは、" & vbCrLf
                 Body = Body + ToUrl & vbCrLf + "です。" & vbCrLf & vbCrLf
                 Body = Body + "価格は、" & vbCrLf
-                Body = Body + DataAmzn(OPT_TEMP).Price & " 円です。"
+                Body = Body & DataAmzn(OPT_TEMP).Price & " 円です。"
             Else
                 Body = Body + "<p><img border = ""0"" src=""https://www.restock-bell.example/Version/Image/TitleTopPage3.jpg"" alt=""ショップディンドンメール通知""></p>"
 
