@@ -57,6 +57,8 @@ Partial Public Class FormOption
         ' Adding the frame width back makes the client area as wide as Panel1, less 3 pixels. With
         ' Panel1 at 500 and DeltaX at 16, Width becomes 513 and the client area 497. DeltaX has to
         ' be read before Width changes.
+        ' The controls in the tabs were scaled by the font width against the designer's 6 (7 under Mono); Panel1 follows them.
+        SplitContainerOption.SplitterDistance = CInt(SplitContainerOption.SplitterDistance * CurrentAutoScaleDimensions.Width / 6)
         Me.Width = SplitContainerOption.SplitterDistance + DeltaX - 3
     End Sub
 

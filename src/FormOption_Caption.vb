@@ -207,7 +207,11 @@ Partial Public Class FormOption
         If restart Then
             ' FlagRestart is set before Application.Restart, which closes the open forms.
             FlagRestart = True
+            ' Mono's Application.Exit closes FormMain before this dialog (no second Apply with its
+            ' bounds) and leaves the main loop waiting, so the old process ends here.
+            IsCancel = True
             Application.Restart()
+            End
         End If
 
     End Sub

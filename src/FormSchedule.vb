@@ -401,8 +401,8 @@ Public Class FormSchedule
             ComboPattern(Idx).SelectedIndex = 0
             ' & joins the date and the time as text, which is then converted back to a Date for
             ' Value.
-            DtPickerStart(Idx).Value = Today & TimeSerial(0, 0, 0)
-            DtPickerFinal(Idx).Value = Today & TimeSerial(23, 59, 0)
+            DtPickerStart(Idx).Value = Today & " " & TimeSerial(0, 0, 0)
+            DtPickerFinal(Idx).Value = Today & " " & TimeSerial(23, 59, 0)
             ' 60 per minute is the spinner maximum, used as the reset value.
             UpDownLimit(Idx).Value = 60
         Next Idx

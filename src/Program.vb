@@ -538,18 +538,19 @@ Module Program
         With FormMain
 
             ' A minimized window has no usable position, so BeforeFormMainBounds is saved instead.
-            ' When only the toolbar is visible (window shade), BackShade is saved as HEIGHT. The
-            ' next start then opens at that height, not the collapsed one.
+            ' When only the toolbar and status bar are visible (window shade, as MyFrm.Window_Shade and
+            ' Order_TourStop see it), BackShade is saved as HEIGHT. The next start then opens at that
+            ' height, not the collapsed one.
             If .WindowState <> FormWindowState.Minimized Then
                 MyCom.InitialPut("FORM MAIN", "LEFT", .Left, FileNameINI)
                 MyCom.InitialPut("FORM MAIN", "TOP", .Top, FileNameINI)
                 MyCom.InitialPut("FORM MAIN", "WIDTH", .Width, FileNameINI)
-                MyCom.InitialPut("FORM MAIN", "HEIGHT", If(.ClientSize.Height <> .TBar.Height, .Height, BackShade), FileNameINI)
+                MyCom.InitialPut("FORM MAIN", "HEIGHT", If(.ClientSize.Height <> .TBar.Height + .SBar.Height, .Height, BackShade), FileNameINI)
             Else
                 MyCom.InitialPut("FORM MAIN", "LEFT", BeforeFormMainBounds.Left, FileNameINI)
                 MyCom.InitialPut("FORM MAIN", "TOP", BeforeFormMainBounds.Top, FileNameINI)
                 MyCom.InitialPut("FORM MAIN", "WIDTH", BeforeFormMainBounds.Width, FileNameINI)
-                MyCom.InitialPut("FORM MAIN", "HEIGHT", If(.ClientSize.Height <> .TBar.Height, BeforeFormMainBounds.Height, BackShade), FileNameINI)
+                MyCom.InitialPut("FORM MAIN", "HEIGHT", If(.ClientSize.Height <> .TBar.Height + .SBar.Height, BeforeFormMainBounds.Height, BackShade), FileNameINI)
             End If
 
             MyCom.InitialPut("FORM MAIN", "WINDOW SHADE", BackShade, FileNameINI)

@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Settings and rules that every job rests on: SYSTEM.INI through the INI stand-in, the mail
 ' sender string of the options dialog, ASIN extraction and the logic expressions of MyArr.
 Public Class SettingsTests
