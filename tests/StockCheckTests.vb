@@ -225,6 +225,16 @@ Public Class StockCheckTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub MissingPageGivesNothingThroughMsxmlAndTheErrorPageThroughWinInet()
+        S.Ui(Sub()
+                 Dim Url As String = "http://books.rakuten.co.jp/rb/99999999/"
+                 Assert.Null(MyMSX.Download_ByServerXML(Url))
+                 Assert.Null(MyMSX.Download_ByMSXML2(Url))
+                 Assert.Contains("404", Text.Encoding.UTF8.GetString(MyWeb.Download_ByDLL(Url)))
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData("http://7net.omni7.jp/detail/1106543210", Order.CHECK_METHOD.MSXML_GET, "TalveBex検証用 オムニ７商品A", 1980, "1106543210", Order.STOCK.ORDER_POSSIBLE)>
     <InlineData("http://7net.omni7.jp/detail/1106543211", Order.CHECK_METHOD.DLL, "TalveBex検証用 オムニ７商品B", 2480, "1106543211", Order.STOCK.ORDER_IMPOSSIBLE)>
