@@ -389,6 +389,7 @@ Partial Public Class FormMain
                     End Select
 
                 Case Keys.Alt                                       'ALT
+                    If IsNothing(ListTask) Then Exit Sub
                     Row = GridTask.CurrentRow.Index
                     Select Case e.KeyCode
                         Case Keys.Up

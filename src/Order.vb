@@ -1011,6 +1011,7 @@ ErrorHandle:
     End Sub
 
     Public Sub Order_ListSort(Typ As String)                                                ' ソートタイプが、状態・在庫・ショップなら数値、名称なら文字列に対し
+        If IsNothing(ListTask) Then Exit Sub
         Dim SortOrd As SortOrder
         Dim SortTarget(UBound(ListTask)) As Long                                            '  データでソートした番号をもとめる
         Dim SortString(UBound(ListTask)) As String

@@ -674,6 +674,8 @@ Module Program
 
             .AcceptButton = .ButtonOK(0)
             .CancelButton = .ButtonCancel(0)
+            ' Mono closes the dialog as soon as a button's DialogResult is set, before its Click sets IsCancel.
+            .ButtonCancel(0).DialogResult = DialogResult.None
 
             ' On first run, every cancel button is disabled, so the dialog is meant to be closed
             ' with OK.

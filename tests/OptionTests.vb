@@ -146,6 +146,26 @@ Public Class OptionTests
     End Sub
 
     <Fact>
+    Public Sub CancelClosesTheDialogWithoutSavingItsChanges()
+        Dim File As String = Ini()
+        Program.OptTourStyle = 2
+        Program.SaveInit("")
+        TalveBex.My.MyProject.Forms.FormOption = Nothing                        ' a fresh dialog, as each opening has
+        Dim Dlg As FormOption = TalveBex.My.MyProject.Forms.FormOption
+        Dim Clicker As New Timer With {.Interval = 200}
+        AddHandler Clicker.Tick, Sub()
+                                     Clicker.Stop()
+                                     Dlg.RadioTourStyle(0).Checked = True
+                                     Dlg.ButtonCancel(0).PerformClick()     ' what Esc does too, as the dialog's CancelButton
+                                     If Not Dlg.IsDisposed Then Dlg.Close()
+                                 End Sub
+        Clicker.Start()
+        Program.Disp_OptionWindow()
+        Clicker.Dispose()
+        Assert.Equal({"2", "2"}, {CStr(Program.OptTourStyle), MyCom.InitialGet("OPTION", "TOUR STYLE", "", File)})
+    End Sub
+
+    <Fact>
     Public Sub ShadedWindowIsSavedWithTheHeightItOpensAtAgain()
         Dim File As String = Ini()
         Dim Main As FormMain = TalveBex.My.MyProject.Forms.FormMain

@@ -63,6 +63,17 @@ Public Class TaskListTests
         Assert.All(Order.ListTask, Sub(T) Assert.True(T.Enabled))
     End Sub
 
+    <Fact>
+    Public Sub SortAndAltArrowsLeaveAnEmptyListAsItIs()
+        FillList()
+        Order.Order_ListClear()                                                 ' what 全て削除 does once confirmed
+        Main.TsSplitButtonTask.DropDownItems.Cast(Of ToolStripItem).First(Function(I) I.Text = "ソート：状態").PerformClick()
+        GetType(FormMain).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(Main, {New KeyEventArgs(Keys.Alt Or Keys.Up)})
+        Assert.Null(Order.ListTask)
+        Assert.Equal(0, Main.GridTask.RowCount)
+    End Sub
+
     ' The range menu's ItemClicked, as the menu raises it for a clicked entry (Mono's PerformClick
     ' does not reach a context menu's ItemClicked).
     Private Shared Sub ClickRange(Name As String)
