@@ -171,7 +171,7 @@ Module Access
 
         Program.StatusBar_NetworkAccess(False)
 
-        If Doc Is Nothing Then
+        If Doc Is Nothing OrElse Doc.Body Is Nothing Then
             Program.PrintC("x Html Acquisition failure", True)
             Return ""
         Else

@@ -427,6 +427,7 @@ L0:
             If (Doc IsNot Nothing) Then Exit Do
             Application.DoEvents()
         Loop
+        If Doc.Body Is Nothing Then Return ""
         Return Doc.Body.InnerHtml
     End Function
 
