@@ -70,9 +70,9 @@ Module Batti
             ' 注文数量を設定する
             If MyCom.CommandLine_CheckAccord("/quant=*") <> "" Then
                 Qty = MyCom.CommandLine_GetPullEqual("/quant")
-                ' IsNumeric accepts decimals, which CType then rounds to even: "2.5" becomes 2.
-                ' Zero and negative values pass.
-                If IsNumeric(Qty) = False Then Exit_Batti(BATTI_ERROR.WRONG_QUANT)
+                ' Only a whole number of 1 or more is accepted; decimals, zero and negative values end with WRONG_QUANT.
+                Dim QtyNum As Integer = 0
+                If Integer.TryParse(Qty, QtyNum) = False OrElse QtyNum <= 0 Then Exit_Batti(BATTI_ERROR.WRONG_QUANT)
                 .OrderQuant = CType(Qty, Integer)
             Else
                 .OrderQuant = 1

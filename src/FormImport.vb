@@ -131,7 +131,7 @@ Public Class FormImport
             End Select
 
             Temp = CsvData(CCOL_QUANT, i + 1)
-            If IsNumeric(Temp) = False Then
+            If Integer.TryParse(Temp, NewTask.OrderQuant) = False OrElse NewTask.OrderQuant <= 0 Then
                 PrintCsvError(i, "注文個数は、""1""以上の整数で設定してください。")
                 hErr = True
             Else
