@@ -109,9 +109,8 @@ Module Choice
                             End If
                         End If
                     Else
-                        ' A subject with a count of zero has no items, so setting index 0 raises
-                        ' an error.
-                        .ComboChoice(Cnt).SelectedIndex = 0
+                        ' A subject with a count of zero has no items, so no index is set for it.
+                        If .ComboChoice(Cnt).Items.Count > 0 Then .ComboChoice(Cnt).SelectedIndex = 0
                     End If
 
                     CountChoiceSubject += 1
