@@ -84,6 +84,7 @@ Public Class FormImport
         PBar.Maximum = UBound(CsvData, 2)
 
         'インポート開始
+        BefErrLin = -1
         IsProcessing = True
         ProcessStart()
         LabelProgress.Text = FileName & " からのインポートを開始します。"
@@ -102,8 +103,7 @@ Public Class FormImport
                     hErr = True
             End Select
 
-            ' A non-numeric price with "<" or ">" is logged but does not set hErr; the row is kept
-            ' with BuyPrice 0.
+            ' A non-numeric price with "<" or ">" is logged and sets hErr, like the other checks.
             Temp = CsvData(CCOL_PRICE, i + 1)
             Select Case CsvData(CCOL_CONDITION, i + 1)
                 Case "<" '価格以下
@@ -112,6 +112,7 @@ Public Class FormImport
                     Else
                         NewTask.BuyPrice = 0
                         PrintCsvError(i, "条件に、""<""(価格以下)、を指定した場合は、指定価格に価格を設定して下さい。")
+                        hErr = True
                     End If
                 Case ">" '価格以上
                     If IsNumeric(Temp) = True Then
@@ -122,6 +123,7 @@ Public Class FormImport
                     Else
                         NewTask.BuyPrice = 0
                         PrintCsvError(i, "条件に、"">""(価格以上)、を指定した場合は、指定価格に価格を設定して下さい。")
+                        hErr = True
                     End If
                 Case "∞"  '価格指定無し
                     NewTask.BuyPrice = 0
@@ -275,8 +277,8 @@ Public Class FormImport
         Dim strTemp() As String
         Dim i As Integer
 
-        ProcessStart()
         If IsNothing(ListTask) = True Then Exit Sub
+        ProcessStart()
 
         '列数設定
         ReDim CsvData(11, UBound(ListTask) + 1)
