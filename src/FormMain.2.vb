@@ -155,7 +155,7 @@ Partial Public Class FormMain
             For I = 0 To 6
                 Using wBitmap As New Bitmap(.Images(I))
                     Using wIcon As Icon = Icon.FromHandle(wBitmap.GetHicon)
-                        TrayIcon(I) = wIcon
+                        TrayIcon(I) = CType(wIcon.Clone(), Icon)
                     End Using
                 End Using
             Next I
@@ -390,6 +390,7 @@ Partial Public Class FormMain
 
                 Case Keys.Alt                                       'ALT
                     If IsNothing(ListTask) Then Exit Sub
+                    If (GridTask.CurrentRow Is Nothing) Then Exit Sub
                     Row = GridTask.CurrentRow.Index
                     Select Case e.KeyCode
                         Case Keys.Up
