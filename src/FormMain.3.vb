@@ -205,7 +205,7 @@ L_Exit:
         Next
     End Sub
     Private Sub WebMain_StatusTextChanged(sender As Object, e As EventArgs) Handles WebMain.StatusTextChanged
-        FormDebug.TextWebMessage.Text = Text
+        FormDebug.TextWebMessage.Text = WebMain.StatusText
     End Sub
 
     ''' <summary>
