@@ -36,7 +36,7 @@ Partial Public Class FormMain
                 If 2 <= GridTask.SelectedRows.Count Then
                     Dim FlagExistDisabledTask As Boolean = False
                     For Each DataRow As DataGridViewRow In GridTask.SelectedRows
-                        If (ListTask(DataRow.Index).Enabled = False) Then
+                        If (DataRow.Index <= UBound(ListTask)) AndAlso (ListTask(DataRow.Index).Enabled = False) Then
                             FlagExistDisabledTask = True
                             Exit For
                         End If
