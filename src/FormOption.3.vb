@@ -401,7 +401,7 @@ Partial Public Class FormOption
                     Case "オムニ７"
                         sURL = "/Page_6_Option.htm#Account_SevenNetShopping"
 
-                    Case "楽天ブックス・市場"
+                    Case "楽天ブックス・楽天市場・楽天ビック"
                         sURL = "/Page_6_Option.htm#Account_Rakuten"
 
                     Case "Amazon"
@@ -524,7 +524,7 @@ Partial Public Class FormOption
                 Case "オムニ７"
                     sURL = "/Page_7_Site.htm#SevenNetShopping"
 
-                Case "楽天ブックス・楽天市場"
+                Case "楽天ブックス・楽天市場・楽天ビック"
                     sURL = "/Page_7_Site.htm#RakutenBooks"
 
                 Case "Amazon"
