@@ -179,7 +179,7 @@ Module MyArr
         ReDim Preserve List(UBound(List) + 1)
         On Error GoTo 0
 
-        If UBound(List) < Pos Then Pos = UBound(List) + 1
+        If UBound(List) < Pos Then Pos = UBound(List)
         ' Shifts items right, walking back from the end so each value is copied before its slot is
         ' overwritten. For example, [a,b,c] with Pos 1 becomes [a,x,b,c].
         For i = UBound(List) To Pos + 1 Step -1
@@ -199,7 +199,7 @@ L0:
         ReDim Preserve List(UBound(List) + 1)
         On Error GoTo 0
 
-        If UBound(List) < Pos Then Pos = UBound(List) + 1
+        If UBound(List) < Pos Then Pos = UBound(List)
         For i = UBound(List) To Pos + 1 Step -1
             List(i) = List(i - 1)
         Next i
@@ -217,7 +217,7 @@ L0:
         ReDim Preserve List(UBound(List) + 1)
         On Error GoTo 0
 
-        If UBound(List) < Pos Then Pos = UBound(List) + 1
+        If UBound(List) < Pos Then Pos = UBound(List)
         For i = UBound(List) To Pos + 1 Step -1
             List(i) = List(i - 1)
         Next i
@@ -235,7 +235,7 @@ L0:
         ReDim Preserve List(UBound(List) + 1)
         On Error GoTo 0
 
-        If UBound(List) < Pos Then Pos = UBound(List) + 1
+        If UBound(List) < Pos Then Pos = UBound(List)
         For i = UBound(List) To Pos + 1 Step -1
             List(i) = List(i - 1)
         Next i
