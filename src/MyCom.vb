@@ -140,7 +140,8 @@ Module MyCom
 		' negative time.
 		If Bef + Scd <= Environment.TickCount Then Exit Sub
 		If FlgBlk Then
-			Threading.Thread.Sleep(Bef + Scd - Environment.TickCount)
+			Tim = Bef + Scd - Environment.TickCount
+			If 0 < Tim Then Threading.Thread.Sleep(CInt(Tim))
 		Else
 			Tim = Bef + Scd
 			While True
