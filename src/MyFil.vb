@@ -101,23 +101,23 @@ Module MyFil
     '**********************************************************
     '*  型定義
     '**********************************************************
-    <StructLayoutAttribute(LayoutKind.Explicit, Pack:=1)>
+    <StructLayoutAttribute(LayoutKind.Sequential, Pack:=1)>
     Public Structure SHFILEOPSTRUCT
 
-        <FieldOffset(0)> Public hWnd As IntPtr
-        <FieldOffset(0)> Public wFunc As Integer
+        Public hWnd As IntPtr
+        Public wFunc As Integer
 
-        <FieldOffset(0), MarshalAs(UnmanagedType.LPStr)>
+        <MarshalAs(UnmanagedType.LPWStr)>
         Public pFrom As String
 
-        <FieldOffset(0), MarshalAs(UnmanagedType.LPStr)>
+        <MarshalAs(UnmanagedType.LPWStr)>
         Public pTo As String
 
-        <FieldOffset(0)> Public fFlags As Short
-        <FieldOffset(0)> Public fAnyOperationsAborted As Boolean
-        <FieldOffset(0)> Public hNameMappings As IntPtr
+        Public fFlags As Short
+        Public fAnyOperationsAborted As Boolean
+        Public hNameMappings As IntPtr
 
-        <FieldOffset(0), MarshalAs(UnmanagedType.LPStr)>
+        <MarshalAs(UnmanagedType.LPWStr)>
         Public lpszProgressTitle As String
     End Structure
 
@@ -223,6 +223,7 @@ Module MyFil
         Try
             My.Computer.FileSystem.RenameFile(File_a, FileTo)
         Catch ex As Exception
+            Throw
 
         End Try
     End Sub
@@ -607,7 +608,7 @@ ErrHandler_FileOpen:
         Using Parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(FileName, Enc)
             Parser.TextFieldType = FileIO.FieldType.Delimited
             Parser.SetDelimiters(Dlm)
-            Parser.HasFieldsEnclosedInQuotes = False
+            Parser.HasFieldsEnclosedInQuotes = True
 
             Do While Parser.EndOfData = False
                 '要素の最大数を更新
@@ -624,7 +625,7 @@ ErrHandler_FileOpen:
         Using Parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(FileName, Enc)
             Parser.TextFieldType = FileIO.FieldType.Delimited
             Parser.SetDelimiters(Dlm)
-            Parser.HasFieldsEnclosedInQuotes = False
+            Parser.HasFieldsEnclosedInQuotes = True
 
             Do While Parser.EndOfData = False
                 strArr = Parser.ReadFields()
@@ -705,10 +706,11 @@ ErrHandler_FileOpen:
         Dim i As Integer
 
         'データの修正
+        Chart = CType(Chart.Clone(), String(,))
         For j = 0 To UBound(Chart, 2)
             For i = 0 To UBound(Chart, 1)
                 Chart(i, j) = Replace(Chart(i, j), """", """""")
-                If InStr(Chart(i, j), """") <> 0 OrElse InStr(Chart(i, j), ",") <> 0 Then
+                If InStr(Chart(i, j), """") <> 0 OrElse InStr(Chart(i, j), Dlm) <> 0 Then
                     Chart(i, j) = """" & Chart(i, j) & """"
                 End If
             Next
@@ -727,6 +729,9 @@ ErrHandler_FileOpen:
         sw.Close()
         Return True
 ErrHandler:
+        On Error GoTo -1
+        On Error Resume Next
+        If sw IsNot Nothing Then sw.Close()
         Return False
     End Function
 
@@ -829,7 +834,7 @@ ErrHandler:
         RootIdx = OpenRead(FileName, ENUM_FILE_TYPE.TEXT)
 
         '▼親フォルダのクリア
-        Delete(RootFolder)
+        If System.IO.Directory.Exists(RootFolder) Then CleanFolder(RootFolder)
 
         '▼リード
         strLine = LineInput(RootIdx)
@@ -936,7 +941,7 @@ ErrHandler:
             strOut = ""
         Else
             API.GetShortPathNameA(Path, strBuf, Len(strBuf))
-            strOut = Left(strBuf, InStr(strBuf, vbNullChar) - 1)
+            strOut = If(InStr(strBuf, vbNullChar) = 0, Path, Left(strBuf, InStr(strBuf, vbNullChar) - 1))
         End If
 
         Return strOut
@@ -1129,7 +1134,8 @@ ErrHandler:
             If InStr(1, m_FileName, "\") = 0 Then
                 Return ""
             Else
-                Return Right(Path(""), InStr(1, StrReverse(Path("")), "\") - 1)
+                Dim intPos As Integer = InStr(1, StrReverse(Path("")), "\")
+                Return If(intPos = 0, Path(""), Right(Path(""), intPos - 1))
             End If
         End Get
     End Property
