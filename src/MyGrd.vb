@@ -19,7 +19,7 @@ Module MyGrd
 		Dim ListAlign(UBound(ListStr)) As String
 
 		For I = 0 To UBound(ListStr)
-			If ListStr(I).Substring(0, 1) Like "[<>^]" Then
+			If ListStr(I).Length > 0 AndAlso ListStr(I).Substring(0, 1) Like "[<>^]" Then
 				ListAlign(I) = ListStr(I).Substring(0, 1)
 				ListStr(I) = ListStr(I).Substring(1, ListStr(I).Length - 1)
 			End If
@@ -51,7 +51,7 @@ Module MyGrd
 	''' first, so removing rows in that order leaves the lower indexes valid.
 	''' </summary>
 	Public Function GetSelectedRowsIndex(Grd As DataGridView, Optional Dir As System.Windows.Forms.SortOrder = SortOrder.None) As Integer()
-		Dim Ret As Integer() = Nothing
+		Dim Ret As Integer() = {}
 
 		For Each Row As DataGridViewRow In Grd.SelectedRows
 			MyArr.AddInt(Ret, Row.Index)
@@ -77,7 +77,7 @@ Module MyGrd
 
 			.Rows(n).HeaderCell.Value = MyStr.GeToken(Mes, vbTab, 0)
 			Mes = MyStr.CutToken(1, Mes, "", vbTab, True)
-			MyGrd.SetClipH(Grd, 0, .RowCount - 1, Mes)
+			MyGrd.SetClipH(Grd, 0, n, Mes)
 		End With
 	End Sub
 
@@ -357,7 +357,7 @@ Module MyGrd
 					x1 = .ColumnCount - 1
 				End If
 				If y1 = -1 Then
-					y1 = .RowCount - 1
+					y1 = .RowCount - 1 - If(.NewRowIndex >= 0, 1, 0)
 				End If
 				For yy = y0 To y1
 					For xx = x0 To x1
@@ -388,7 +388,7 @@ Module MyGrd
 			Enc = System.Text.Encoding.GetEncoding("Shift-JIS")
 		End If
 		Using fs = New StreamReader(FileName, Enc)
-			Do
+			Do Until fs.EndOfStream
 				Dim Buf As String = fs.ReadLine		' 1レコード読み込み
 				Dim datas() As String = MyStr.Get_Token(Buf, Dlm, False, False, True, False, "(", ")", 1)
 
@@ -396,7 +396,7 @@ Module MyGrd
 					datas(I) = MyStr.StrExcludeDblQuart(datas(I))
 				Next I
 				Grd.Rows.Add(datas)
-			Loop Until fs.EndOfStream
+			Loop
 			fs.Close()
 		End Using
 
