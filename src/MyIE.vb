@@ -73,7 +73,7 @@ Module MyIE
     ''' <param name="Obj">WebBrowser制御名</param>
     ''' <param name="FlgSilent">ScriptErrorどうする？</param>
     Public Sub WebBrowser_InitDefault(ByVal Obj As WebBrowser, ByVal FlgSilent As Boolean)
-        Obj.ScriptErrorsSuppressed = True
+        Obj.ScriptErrorsSuppressed = FlgSilent
     End Sub
 
     ''' <summary>
@@ -158,14 +158,14 @@ Module MyIE
                         Hrf = Lnk & Hrf
                     Else
                         ' Each leading "../" removes one directory level from Base through
-                        ' Path.GetDirectoryName. One more level is removed at the join to drop the
+                        ' UrlParent. One more level is removed at the join to drop the
                         ' file part.
                         Dim dirLink As String = Lnk
                         Do While Left(Hrf, 3) = "../"
-                            dirLink = System.IO.Path.GetDirectoryName(dirLink)
+                            dirLink = UrlParent(dirLink)
                             Hrf = Right(Hrf, Len(Hrf) - 3)
                         Loop
-                        Hrf = System.IO.Path.GetDirectoryName(dirLink) & "/" &
+                        Hrf = UrlParent(dirLink) & "/" &
                       If(Left(Hrf, 1) <> "/", Hrf, Right(Hrf, Len(Hrf) - 1))
                     End If
                 End If
@@ -221,6 +221,12 @@ Continue_For:
         End If
 
         Return Ret
+    End Function
+
+    Private Function UrlParent(ByVal Url As String) As String
+        Dim p As Integer = InStrRev(Url, "/")
+        If p <= 0 Then Return ""
+        Return Left(Url, p - 1)
     End Function
 
     ' <summary>
@@ -495,7 +501,7 @@ L0:
         Dim Start As Integer = Environment.TickCount
         Do
             ' Url is a Like pattern, not an exact string.
-            If ObjIE.Url.ToString Like Url Then Exit Do
+            If ObjIE.Url IsNot Nothing AndAlso ObjIE.Url.ToString Like Url Then Exit Do
             WaitTime(100, True, True)
         Loop While Start + TimeOutLimit > Environment.TickCount
     End Sub
@@ -529,7 +535,7 @@ L0:
     ''' <param name="ObjIE">WebBrowserコントロール旧型</param>
     ''' <returns>Html</returns>
     Public Function GetSource(ByRef ObjIE As ExWebBrowser) As String
-        Dim Buff As Byte() = New Byte(CInt(ObjIE.DocumentStream.Length)) {}
+        Dim Buff As Byte() = New Byte(CInt(ObjIE.DocumentStream.Length) - 1) {}
         ObjIE.DocumentStream.Read(Buff, 0, CInt(ObjIE.DocumentStream.Length))
         ' The bytes are decoded with the document's own character set.
         GetSource = System.Text.Encoding.GetEncoding(ObjIE.Document.Encoding).
@@ -551,6 +557,7 @@ L0:
         Dim Wk As String()
         If System.IO.File.Exists(FileName) Then
             Dim objReader As New System.IO.StreamReader(FileName)
+            Try
             Do
                 s = objReader.ReadLine
                 If IsNothing(s) Then Exit Do
@@ -561,12 +568,15 @@ L0:
                     ' Only the first two ":" parts are used, so text after a second colon is
                     ' dropped. For example, "user:abc" gives element "user" and text "abc".
                     Wk = Split(s, ":")
+                    If UBound(Wk) < 1 Then Continue Do
                     MyArr.AddStr(AutoInputSiteUrl, Url)
                     MyArr.AddStr(AutoInputElementName, Wk(0))
                     MyArr.AddStr(AutoInputText, Wk(1))
                 End If
             Loop
-            objReader.Close()
+            Finally
+                objReader.Close()
+            End Try
         End If
     End Sub
 
@@ -583,7 +593,7 @@ L0:
         '入力
         For row = 0 To 1
             For i = 0 To UBound(AutoInputSiteUrl)
-                If ObjWeb.Url.ToString Like AutoInputSiteUrl(i) Then
+                If ObjWeb.Url IsNot Nothing AndAlso ObjWeb.Url.ToString Like AutoInputSiteUrl(i) Then
                     Dim hnd As HtmlElement
                     ' A name without a comma is looked up directly in Doc.All. A name with a comma
                     ' is an attribute,value list and may wait up to 15 s per entry.
@@ -806,7 +816,7 @@ L0:
                         If Elm.InnerText Is Nothing Then
                             IsT = False : Exit For
                         End If
-                        If Not Elm.InnerText Like P(i + 1) Then
+                        If Not LCase(Elm.InnerText) Like P(i + 1) Then
                             IsT = False : Exit For
                         End If
                         Continue For
@@ -1045,6 +1055,11 @@ L0:
         Dim Size As Integer = 4095
         ' The buffer holds 4096 characters, and Size tells the API how much it may use.
         Dim AA As String = CStr(API.InternetGetCookie(Url, Nam, Buffer, Size))
+        If Not CBool(AA) AndAlso Size > 4095 Then
+            Buffer = New StringBuilder(Size + 1)
+            AA = CStr(API.InternetGetCookie(Url, Nam, Buffer, Size))
+        End If
+        If Not CBool(AA) Then Return New String() {}
         ' The cookie string is "a=1; b=x=y". Only the first "=" becomes a tab, so the result is
         ' {"a<TAB>1", "b<TAB>x=y"} and values containing "=" stay whole.
         Dim Buff = Split(Buffer.ToString, "; ")
@@ -1065,8 +1080,8 @@ L0:
     Public Function SetCookie(ByVal Url As String, ByVal Nam As String, ByVal Val As String, Optional Exp As Date? = Nothing) As Boolean
         Dim WkVal As String = Val
         ' The date is written as given and labelled GMT, so Exp should already be in UTC. The day
-        ' and month names come from the current culture.
-        If Exp IsNot Nothing Then WkVal &= "; expires = " & Format(Exp, "ddd, dd-MMM-yyyy HH:mm:ss") & " GMT"
+        ' and month names come from the invariant culture.
+        If Exp IsNot Nothing Then WkVal &= "; expires = " & Exp.Value.ToString("ddd, dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & " GMT"
         Return API.InternetSetCookie(Url, Nam, WkVal)
     End Function
 
