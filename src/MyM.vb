@@ -130,7 +130,7 @@ Module MyMSX
             .setRequestHeader("Cache-Control", "no-store, no-cache, must-revalidate")
             .setRequestHeader("Cache-Control", "post-check=0, pre-check=0")
             If MyWeb.AssignProxy <> "" Then
-                .setProxy(2, MyWeb.AssignProxy, "")
+                CObj(DownloadMsx).setProxy(2, MyWeb.AssignProxy, "")
             End If
             If MyWeb.UserAgent <> "" Then
                 .setRequestHeader("User-Agent", MyWeb.UserAgent)
@@ -166,7 +166,7 @@ Module MyMSX
                 .setRequestHeader(ky, MyWeb.HeaderEdge(ky))
             Next
             If MyWeb.AssignProxy <> "" Then
-                .setProxy(2, MyWeb.AssignProxy, "")
+                CObj(DownloadMsx).setProxy(2, MyWeb.AssignProxy, "")
             End If
             If MyWeb.UserAgent <> "" Then
                 .setRequestHeader("User-Agent", MyWeb.UserAgent)
@@ -214,7 +214,9 @@ Module MyPicture
     ''' </summary>
     Public Sub Print_Shadow(Gr As Graphics, xx As Integer, yy As Integer, Txt As String, Fnt As Font, Col As Color)
         Gr.DrawString(Txt, Fnt, Brushes.Black, xx + 1, yy + 1)
-        Gr.DrawString(Txt, Fnt, New SolidBrush(Col), xx, yy)
+        Using br As New SolidBrush(Col)
+            Gr.DrawString(Txt, Fnt, br, xx, yy)
+        End Using
     End Sub
 
     ''' <summary>
@@ -318,13 +320,13 @@ Module MyTxt
             Dim Txt = .Text & vbCrLf & Mes
             If Lim <= Len(Txt) Then
                 Txt = Right(Txt, Lim)
-                Dim p1 = InStr(1, Txt, vbCrLf)
+                Dim p1 = InStr(1, Txt, vbLf)
                 If p1 Then
-                    Txt = Right(Txt, Len(Txt) - p1 - 1)
+                    Txt = Right(Txt, Len(Txt) - p1)
                 End If
             End If
             .Text = Txt
-            .SelectionStart = Txt.LastIndexOf(vbCrLf)
+            .SelectionStart = Math.Max(0, .Text.LastIndexOf(vbLf))
             .ScrollToCaret()
         End With
     End Sub
@@ -363,7 +365,7 @@ Module MyTxt
             Obj.Text = Trim(Min)
             Exit Sub
         End If
-        Obj.Text = Format(CDec(Buf), Fmt)
+        Obj.Text = Format(Get_InScope(CDec(Buf), Min, Max), Fmt)
         Obj.SelectionStart = iStart
     End Sub
 
@@ -372,7 +374,7 @@ Module MyTxt
         ' SelectionStart is 0-based and InStr is 1-based. Adding 2 starts the search one character
         ' past the current selection start, so the same hit is not found again: a selection at 5
         ' searches from 7. Returns the 1-based position, or -1.
-        If iStart = 0 Then
+        If iStart = 0 AndAlso Obj.SelectionLength = 0 Then
             iStart = 1
         Else
             iStart += 2
@@ -409,7 +411,8 @@ Module MyTxt
             Return -1
         End If
         ' Find returns a 0-based index or -1, unlike the 1-based result of the TextBox overload.
-        Dim ip As Integer = Obj.Find(Wrd, Obj.SelectionStart + 1, RichTextBoxFinds.None)
+        Dim ip As Integer = Obj.Find(Wrd, Math.Min(Obj.SelectionStart + 1, Obj.TextLength), RichTextBoxFinds.None)
+        If ip < 0 Then Return ip
         Obj.SelectionLength = Len(Wrd)
         Obj.ScrollToCaret()
         Return ip
@@ -437,7 +440,7 @@ Module MyTxt
     End Function
 
     Public Function TextBox_PaintWord(Obj As RichTextBox, Wrd As String, Optional Dlm As String = ",") As Integer
-        Dim iPos As Integer = 1
+        Dim iPos As Integer = 0
         Dim ip1 As Integer
         Dim FrsPos As Integer = Integer.MaxValue
         Dim iStart As Integer = Obj.SelectionStart
@@ -459,7 +462,7 @@ Module MyTxt
                 If iPos = 0 Then
                     iPos = 1
                 Else
-                    iPos += 2
+                    iPos += 1
                 End If
                 ip1 = InStr(iPos, Obj.Text, Wrd)
                 If ip1 = 0 Then Exit Do
@@ -470,7 +473,7 @@ Module MyTxt
                 Obj.SelectionLength = Len(Wrd)
                 Obj.SelectionColor = Color.Red
                 Obj.SelectionFont = New System.Drawing.Font(Obj.SelectionFont.Name, Obj.SelectionFont.Size, Drawing.FontStyle.Bold)
-                iPos = ip1 + 1
+                iPos = ip1
             Loop
 
         Else
@@ -480,7 +483,7 @@ Module MyTxt
                 If iPos = 0 Then
                     iPos = 1
                 Else
-                    iPos += 2
+                    iPos += 1
                 End If
                 ip1 = InString(iPos, Obj.Text, Buf, wLenSchText)
                 If ip1 = 0 Then Exit Do
@@ -492,7 +495,7 @@ Module MyTxt
                 Obj.SelectionLength = wLenSchText
                 Obj.SelectionColor = Color.Red
                 Obj.SelectionFont = New System.Drawing.Font(Obj.SelectionFont.Name, Obj.SelectionFont.Size, Drawing.FontStyle.Bold)
-                iPos = ip1 + 1
+                iPos = ip1
             Loop
         End If
         ' Restores the caller's selection. The result is the 1-based first hit, or -1.
