@@ -49,6 +49,9 @@ Module MyMed
 	End Sub
 	
 	Function GetMediaLength(Optional ByRef FileSound As String="") As Double
+		If FileSound="" Then
+			FileSound=LastMediaFile
+		End If
 		Dim Buf As String
 		Buf=New String(vbNullChar, 255)
 		Dim Cmd As String = "status " & MyFil.GetShortFileName(FileSound) & " length"
