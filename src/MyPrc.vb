@@ -70,9 +70,9 @@ Module MyPrc
 			Ret = TerminateProcess(PrsHand, 0)
 			CloseHandle(PrsHand)
 			If Ret<>0 Then 
-				Process_Finish=False
-			Else
 				Process_Finish=True
+			Else
+				Process_Finish=False
 			End If
 		End If
 	End Function
