@@ -108,6 +108,7 @@ Module MyReg
 		OwnVal = Ins.GetValue(Nam)
 		If FlgDel Then		'削除
 			If IsNothing(OwnVal) Then '値がない＝削除済み
+				Ins.Close
 				RegistrySet_DWORD=True
 				Exit Function
 			End If
@@ -118,6 +119,8 @@ Module MyReg
 			Catch Exc As Exception
 		        RegistrySet_DWORD=False
 				Exit Function
+			Finally
+				Ins.Close
 			End Try
 		        RegistrySet_DWORD=True
 		Else
@@ -153,6 +156,7 @@ Module MyReg
 		OwnVal = Ins.GetValue(Nam)
 		If FlgDel Then		'削除
 			If IsNothing(OwnVal) Then '値がない＝削除済み
+				Ins.Close
 				RegistrySet_SZ=True
 				Exit Function
 			End If
@@ -162,6 +166,8 @@ Module MyReg
 			Catch Exc As Exception
 		        RegistrySet_SZ=False
 				Exit Function
+			Finally
+				Ins.Close
 			End Try
 
 	        RegistrySet_SZ=True
@@ -231,7 +237,8 @@ Module MyReg
 		            Registry_MakeSubKey = True
 		            Exit Do
 		        Else
-		            WrtIns.CreateSubKey(ChkSub)
+		            Dim NewKey As Microsoft.Win32.RegistryKey = WrtIns.CreateSubKey(ChkSub)
+		            If Not IsNothing(NewKey) Then NewKey.Close
 		            WrtIns.Close
 		    	    Registry_MakeSubKey = True
 		   		    Exit Do
@@ -340,7 +347,8 @@ Module MyReg
     		'キーが存在しない場合は作る
     		ck = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Internet Explorer\Main\FeatureControl", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
     		If IsNothing(ck) Then Exit Sub
-    		ck.CreateSubKey("FEATURE_" & Key)
+    		Dim FeatKey As Microsoft.Win32.RegistryKey = ck.CreateSubKey("FEATURE_" & Key)
+    		If Not IsNothing(FeatKey) Then FeatKey.Close
     		ck.Close
     	End If
     	If FlgErr OrElse Cur<>NewVal Then
@@ -392,6 +400,8 @@ Module MyReg
 	            Call retRegKey.SetValue("Flags", lngFlags, Microsoft.Win32.RegistryValueKind.DWord)
 	        End If
 	    Catch Exc As Exception
+	        RegIEContextMenu = False
+	        Exit Function
 	    Finally
 	        Call retRegKey.Close()
 	        Call myRegKey.Close()
