@@ -24,12 +24,12 @@ Module MySrt
         ' order. For example, {30, 10, 20} gives {1, 2, 0} ascending and {0, 2, 1} descending.
         ' Each pass scans every unflagged item for the smallest or largest, so the cost grows as n
         ' squared. An empty array gives an empty result.
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Integer
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
                 MaxVal = Int32.MaxValue
@@ -37,7 +37,7 @@ Module MySrt
                     If flag(i1) = False Then
                         ' Strict < keeps the first index among equal values, so ties stay in input
                         ' order. The descending branch does the same.
-                        If List(i1) < MaxVal Then ind = i1 : MaxVal = List(i1)
+                        If List(i1) < MaxVal OrElse flag(ind) Then ind = i1 : MaxVal = List(i1)
                     End If
                 Next
                 ' flag marks the chosen index so that later passes skip it, which makes each index
@@ -51,7 +51,7 @@ Module MySrt
                 MinVal = Int32.MinValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If MinVal < (List(i1)) Then
+                        If MinVal < (List(i1)) OrElse flag(ind) Then
                             ind = i1
                             MinVal = (List(i1))
                         End If
@@ -68,18 +68,18 @@ Module MySrt
     ''' Same selection scheme as Get_SortInteger, over Long values with Int64 sentinels.
     ''' </summary>
     Public Function Get_SortLong(ByVal List() As Long, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Long
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
                 MaxVal = Int64.MaxValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If List(i1) < MaxVal Then ind = i1 : MaxVal = List(i1)
+                        If List(i1) < MaxVal OrElse flag(ind) Then ind = i1 : MaxVal = List(i1)
                     End If
                 Next
                 outleft(O) = ind
@@ -91,7 +91,7 @@ Module MySrt
                 MinVal = Int64.MinValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If MinVal < (List(i1)) Then
+                        If MinVal < (List(i1)) OrElse flag(ind) Then
                             ind = i1
                             MinVal = (List(i1))
                         End If
@@ -109,17 +109,17 @@ Module MySrt
     ''' neither has side effects.
     ''' </summary>
     Public Function Get_SortDecimal(ByVal List() As Decimal, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Decimal
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
                 MaxVal = Decimal.MaxValue
                 For i1 = 0 To UBound(List)
-                    If flag(i1) = False And List(i1) < MaxVal Then ind = i1 : MaxVal = List(i1)
+                    If flag(i1) = False And (List(i1) < MaxVal OrElse flag(ind)) Then ind = i1 : MaxVal = List(i1)
                 Next
                 outleft(O) = ind
                 flag(ind) = True 'Đã vào mảng tạm 
@@ -129,7 +129,7 @@ Module MySrt
             For i = 0 To UBound(List)
                 MinVal = Decimal.MinValue
                 For i1 = 0 To UBound(List)
-                    If flag(i1) = False And MinVal < List(i1) Then ind = i1 : MinVal = List(i1)
+                    If flag(i1) = False And (MinVal < List(i1) OrElse flag(ind)) Then ind = i1 : MinVal = List(i1)
                 Next
                 outleft(O) = ind
                 flag(ind) = True 'Đã vào mảng tạm
@@ -139,19 +139,19 @@ Module MySrt
         Return outleft
     End Function
     Public Function Get_SortSingle(ByVal List() As Single, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Single
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             ' LBound of a .NET array is 0, so these loops cover the same range as the other
             ' versions.
             For i = LBound(List) To UBound(List)
                 MaxVal = Single.MaxValue
                 For i1 = LBound(List) To UBound(List)
-                    If flag(i1) = False And List(i1) < MaxVal Then ind = i1 : MaxVal = List(i1)
+                    If flag(i1) = False And (List(i1) < MaxVal OrElse flag(ind)) Then ind = i1 : MaxVal = List(i1)
                 Next
                 outleft(O) = ind
                 flag(ind) = True 'Đã vào mảng tạm 
@@ -161,7 +161,7 @@ Module MySrt
             For i = LBound(List) To UBound(List)
                 MinVal = Single.MinValue
                 For i1 = LBound(List) To UBound(List)
-                    If flag(i1) = False And MinVal < List(i1) Then ind = i1 : MinVal = List(i1)
+                    If flag(i1) = False And (MinVal < List(i1) OrElse flag(ind)) Then ind = i1 : MinVal = List(i1)
                 Next
                 outleft(O) = ind
                 flag(ind) = True 'Đã vào mảng tạm
@@ -174,18 +174,18 @@ Module MySrt
     ''' Same selection scheme, with Double.MaxValue and Double.MinValue as starting bounds.
     ''' </summary>
     Public Function Get_SortDouble(ByVal List() As Double, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Double
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
                 MaxVal = Double.MaxValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If List(i1) < MaxVal Then ind = i1 : MaxVal = List(i1)
+                        If List(i1) < MaxVal OrElse flag(ind) Then ind = i1 : MaxVal = List(i1)
                     End If
                 Next
                 outleft(O) = ind
@@ -197,7 +197,7 @@ Module MySrt
                 MinVal = Double.MinValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If MinVal < (List(i1)) Then
+                        If MinVal < (List(i1)) OrElse flag(ind) Then
                             ind = i1
                             MinVal = (List(i1))
                         End If
@@ -211,22 +211,22 @@ Module MySrt
         Return outleft
     End Function
     Public Function Get_SortString(ByVal List() As String, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As String
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
-                MaxVal = Nothing
+                MaxVal = Nothing : ind = -1
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
                         ' Here <= takes the last of equal strings, so equal strings come out in
-                        ' reverse input order, unlike the numeric versions. A Nothing MaxVal means
+                        ' reverse input order, unlike the numeric versions. An ind of -1 means
                         ' no candidate has been picked yet in this pass. The < and <= operators on
                         ' strings follow the file's Option Compare setting.
-                        If IsNothing(MaxVal) = True OrElse List(i1) <= (MaxVal) Then ind = i1 : MaxVal = List(i1)
+                        If ind = -1 OrElse List(i1) <= (MaxVal) Then ind = i1 : MaxVal = List(i1)
                     End If
                 Next
                 outleft(O) = ind
@@ -258,18 +258,18 @@ Module MySrt
     ''' pass.
     ''' </summary>
     Public Function Get_SortDate(ByVal List() As Date, ByVal Dir As SortOrder) As Integer()
+        If IsNothing(List) = True Then Return Nothing
         Dim MaxVal, MinVal As Date
         Dim ind As Integer 'biến làm chỉ số để lưu chỉ số giá trị max,min trong mảng
         Dim O As Integer = 0 'Biến lưu kết quả trả về
         Dim outleft(UBound(List)) As Integer 'Chỉ số vào kết quả trả về
         Dim flag(UBound(List)) As Boolean 'Cờ đánh dấu phần tử đã vào mảng kết quả
-        If IsNothing(List) = True Then Return Nothing
         If Dir = SortOrder.Ascending Then
             For i = 0 To UBound(List)
                 MaxVal = Date.MaxValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If List(i1) < (MaxVal) Then ind = i1 : MaxVal = List(i1)
+                        If List(i1) < (MaxVal) OrElse flag(ind) Then ind = i1 : MaxVal = List(i1)
                     End If
                 Next
                 outleft(O) = ind
@@ -281,7 +281,7 @@ Module MySrt
                 MinVal = Date.MinValue
                 For i1 = 0 To UBound(List)
                     If flag(i1) = False Then
-                        If MinVal < (List(i1)) Then
+                        If MinVal < (List(i1)) OrElse flag(ind) Then
                             ind = i1
                             MinVal = (List(i1))
                         End If
