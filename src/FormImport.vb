@@ -107,7 +107,7 @@ Public Class FormImport
             Temp = CsvData(CCOL_PRICE, i + 1)
             Select Case CsvData(CCOL_CONDITION, i + 1)
                 Case "<" '価格以下
-                    If IsNumeric(Temp) = True Then
+                    If IsNumeric(Temp) = True AndAlso Math.Abs(CDbl(Temp)) <= Integer.MaxValue Then
                         NewTask.BuyPrice = CInt(Temp)
                     Else
                         NewTask.BuyPrice = 0
@@ -115,7 +115,7 @@ Public Class FormImport
                         hErr = True
                     End If
                 Case ">" '価格以上
-                    If IsNumeric(Temp) = True Then
+                    If IsNumeric(Temp) = True AndAlso Math.Abs(CDbl(Temp)) <= Integer.MaxValue Then
                         ' The sign of BuyPrice holds the condition: positive means "<", negative
                         ' means ">", and 0 means "∞". For example, ">" with 1500 is stored as
                         ' -1500.
@@ -141,7 +141,7 @@ Public Class FormImport
             End If
 
             Temp = CsvData(CCOL_COUNT, i + 1)
-            If IsNumeric(Temp) = False Then
+            If IsNumeric(Temp) = False OrElse Math.Abs(CDbl(Temp)) > Integer.MaxValue Then
                 PrintCsvError(i, "注文回数は、""1""以上の整数で設定してください。")
                 hErr = True
             Else

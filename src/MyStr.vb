@@ -247,7 +247,7 @@ lbContinue:
                 Ofst = 1
             End If
         End If
-        If Len(Txt) <= Ofst Then Return ""
+        If Len(Txt) < Ofst Then Return ""
         Dim I As Integer = InStr(Ofst, Txt, LfCode)
         Dim S As String
         If I = 0 Then
@@ -274,6 +274,8 @@ lbContinue:
             If 0 = Pa AndAlso 0 = Pb Then Exit Do
             If 0 <> Pa AndAlso 0 <> Pb AndAlso Pa < Pb Then
                 St = StrCut(St, Pa, Pb + 1)
+            ElseIf Not FlgOsd Then
+                If 0 <> Pa AndAlso 0 <> Pb Then Pc = Pb + 2 Else Exit Do
             End If
             If FlgOsd Then
                 If (0 = Pa AndAlso 0 <> Pb) OrElse 0 <> Pa AndAlso 0 <> Pb AndAlso Pb < Pa Then
@@ -291,9 +293,9 @@ lbContinue:
     Public Function StrExcludeDblQuart(St As String) As String
         If St = "" Then Return ""
         If Left(St, 1) <> """" OrElse Right(St, 1) <> """" Then Return St
-        St = Replace(St, """""", """")
         If Left(St, 1) = """" Then St = Right(St, Len(St) - 1)
         If Right(St, 1) = """" Then St = Left(St, Len(St) - 1)
+        If St <> "" Then St = Replace(St, """""", """")
         Return St
     End Function
     '括弧の中を除外する
@@ -468,9 +470,9 @@ lbContinue:
             '		startChar = ）
             Dim pairCnt As Long = 1
             Txt = StrReverse(Txt)
-            Ofst = Len(Txt) - Ofst + 1
+            Ofst = Len(Txt) - Ofst + 2
             Do
-                Ofst = InString(Ofst + 1, Txt, S & "," & E, Lmp_Sub, Lmp_Rgt)
+                Ofst = InString(Ofst, Txt, S & "," & E, Lmp_Sub, Lmp_Rgt)
                 If Ofst = 0 Then Return 0 'もしstart～endまでの範囲内にペアとなる括弧がない場合は、0を返す
                 If S = E Then Exit Do
                 If Lmp_Rgt = 0 Then pairCnt += 1
@@ -538,7 +540,7 @@ lbContinue:
         Return St
     End Function
     Public Function StrIns(St As String, Ist As String, Optional Pos As Integer = 1) As String
-        If Pos = -1 Then Pos = Len(St)
+        If Pos = -1 Then Pos = Len(St) + 1
         Return Left(St, Pos - 1) & Ist & Right(St, Len(St) - (Pos - 1))
     End Function
     '           MidToken  手直し時にトークン切り出しするための関数
@@ -766,7 +768,7 @@ lbContinue:
                 Return ENUM_MOJI_TYPE.HALF_ALPHABET_CAPITAL
             Case &H61 To &H7A
                 Return ENUM_MOJI_TYPE.HALF_ALPHABET_SMALL
-            Case &HA6 To &HDF
+            Case &HFF66 To &HFF9F
                 Return ENUM_MOJI_TYPE.HALF_KATAKANA
             Case &H20 To &HFF								'半角その他（半角記号も含む）
                 Return ENUM_MOJI_TYPE.HALF_OTHER
@@ -808,7 +810,7 @@ lbContinue:
     End Function
     '数値化を保証する
     Public Function CorrectNumeric(Txt As String) As Integer
-        If Not IsNumeric(Txt) Then Txt = "0"
+        If Not IsNumeric(Txt) OrElse CDbl(Txt) < Integer.MinValue OrElse CDbl(Txt) > Integer.MaxValue Then Txt = "0"
         Return CInt(Txt)
     End Function
     '文字列中の制御コード（CR・LF・TAB）を削除する
@@ -840,7 +842,7 @@ lbContinue:
         If MesFinal = "" Then
             Bb = Len(Txt) + 1
         Else
-            Bb = InStr(Len_A + 1, Txt, MesFinal)
+            Bb = InStr(Ofst + Len_A, Txt, MesFinal)
             If Bb = 0 Then Return ""
             Bb += If(FlgDel, Len(MesFinal), 0)
         End If
