@@ -33,13 +33,13 @@ Module MyText
 			If Lim <= Len(s) Then
 				s = Right(s, Lim)
 				'가장 가까운카람턴문자의 위치
-				i = InStr(1, s, vbCrLf)
-				If i Then s = Right(s, Len(s) - i - 1)
+				i = InStr(1, s, vbLf)
+				If i Then s = Right(s, Len(s) - i)
 			End If
 			.Text = s
 			' The caret goes to the last line break, not to the end of the text as in the TextBox
 			' overload.
-			.SelectionStart = s.LastIndexOf(vbCrLf)
+			.SelectionStart = Math.Max(0, .Text.LastIndexOf(vbLf))
 			.ScrollToCaret()
 		End With
 	End Sub
@@ -51,7 +51,7 @@ Module MyText
 			s = .SelectionStart
 			' SelectionStart is 0-based and InStr is 1-based, so s+2 starts one character past the
 			' selection start and skips the match already selected.
-			If s = 0 Then s = 1 Else s = s + 2
+			If s = 0 And .SelectionLength = 0 Then s = 1 Else s = s + 2
 			TextBox_Search = InStr(s, .Text, Wrd)
 			If TextBox_Search Then
 				.SelectionStart = TextBox_Search - 1
@@ -87,9 +87,11 @@ Module MyText
 			Else
 				' Find returns a 0-based index or -1, unlike the TextBox overload, which returns a
 				' 1-based position.
-				TextBox_Search = .Find(Wrd, .SelectionStart + 1, RichTextBoxFinds.None)
-				.SelectionLength = Len(Wrd)
-				.ScrollToCaret()
+				TextBox_Search = If(.SelectionStart < .TextLength, .Find(Wrd, .SelectionStart + 1, RichTextBoxFinds.None), -1)
+				If TextBox_Search >= 0 Then
+					.SelectionLength = Len(Wrd)
+					.ScrollToCaret()
+				End If
 			End If
 		End With
 	End Function
@@ -138,7 +140,7 @@ Module MyText
 				If i = 0 Then
 					i = 1
 				Else
-					i = i + 2
+					i = i + 1
 				End If
 				ii = InStr(i, Obj.Text, Wrd)
 				If ii Then
@@ -147,7 +149,7 @@ Module MyText
 					Obj.SelectionLength = Len(Wrd)
 					Obj.SelectionColor = Color.Red
 					Obj.SelectionFont = New System.Drawing.Font(Obj.SelectionFont.Name, Obj.SelectionFont.Size, FontStyle.Bold)
-					i = ii + 1
+					i = ii
 				Else
 					Exit Do
 				End If
@@ -161,7 +163,7 @@ Module MyText
 				If i = 0 Then
 					i = 1
 				Else
-					i = i + 2
+					i = i + 1
 				End If
 				ii = InString(i, Obj.Text, STR, l, -1)
 				If ii Then
@@ -170,7 +172,7 @@ Module MyText
 					Obj.SelectionLength = l
 					Obj.SelectionColor = Color.Red
 					Obj.SelectionFont = New System.Drawing.Font(Obj.SelectionFont.Name, Obj.SelectionFont.Size, FontStyle.Bold)
-					i = ii + 1
+					i = ii
 				Else
 					Exit Do
 				End If
