@@ -73,7 +73,7 @@ Module Site
             ReDim Me.AccessSchedule(4)
             ' LimitTable gets 1440 slots.
             ReDim Me.LimitTable(1439)
-            For i As Integer = 0 To UBound(Me.LimitTable) - 1
+            For i As Integer = 0 To UBound(Me.LimitTable)
                 Me.LimitTable(i) = 60
             Next i
             Me.RapidInterval = LEAST_INTERVAL_SECOND
@@ -207,7 +207,7 @@ Module Site
             .UrlRegularExpression(1) = ""
             .UrlRegularExpression(2) = ""
             .UrlRegularExpression(3) = ""
-            .Domain = "item.rakuten.co.jp"
+            .Domain = "biccamera.rakuten.co.jp"
             .UrlOrderConfirm = "https://biccamera.rakuten.co.jp/mypage/list"
             .SiteForExt = False
             .Covered = True
@@ -231,7 +231,7 @@ Module Site
             .UrlRegularExpression(1) = "^https{0,1}://www.amazon.co.jp/.*/dp/\w{10}/?.*$"
             .UrlRegularExpression(2) = "^https{0,1}://www.amazon.co.jp/[dg]p/\w{10}/?.*$"
             .UrlRegularExpression(3) = "^https{0,1}://www.amazon.co.jp/.*/.*/\w{10}/?.*$"
-            .UrlRegularExclusion(0) = "^httpss{0,1}://www.amazon.co.jp/gp/bestsellers.*$"
+            .UrlRegularExclusion(0) = "^https{0,1}://www.amazon.co.jp/gp/bestsellers.*$"
             .UrlRegularExclusion(1) = ""
             .UrlRegularExclusion(2) = ""
             .UrlRegularExclusion(3) = ""
@@ -541,8 +541,8 @@ Module Site
         '見つからない
         SiteCheckDomain = -1
 
-        ' The first match wins. An entry whose Domain repeats an earlier one, as 楽天ビック repeats
-        ' 楽天市場's, is never returned here.
+        ' The first match wins. An entry whose Domain repeats an earlier one is never returned
+        ' here.
         For idx As Integer = 0 To UBound(DataSite)
             ' Like with "*" on both sides is a substring test. The "-" entry has an empty Domain,
             ' so the pattern becomes "**" and matches every URL. A URL that matches no earlier
@@ -1545,8 +1545,9 @@ NoPrice:
                 End If
 
             Case "楽天市場"
-                Start = InStr(1, Htm, """time_sale"">販売期間", CompareMethod.Binary) + LEAST_INTERVAL_SECOND
+                Start = InStr(1, Htm, """time_sale"">販売期間", CompareMethod.Binary)
                 If Start <> 0 Then
+                    Start += LEAST_INTERVAL_SECOND
                     Dim str As String = MyStr.MidToken(Start, Htm, "class=""time_sale"">", "</span>")
                     If str <> "" Then
                         td = Split(str, "～")
