@@ -383,7 +383,7 @@ L0:
                     End If
                     ObjEleWk2.SetAttribute("Checked", "true")
                     PrintC("o set choice radio " & Trim(ChoiceCount) & " = " & ChoiceID, True)
-                ElseIf (ChoiceMode Like "[[]CHECKBOX[]]*") Then
+                ElseIf (ChoiceMode Like "[[]CHECKBOX[]]*") OrElse (MyIE.GetElementByName(ObjDoc, "choice", ChoiceCount)?.GetAttribute("Type") = "checkbox") Then
                     ChoiceMode = StrExcludeEnclose(ChoiceMode, "[", "]")
                     ' The Nth line is paired with the Nth element named "choice". Radio lines also
                     ' advance ChoiceCount, so lines must follow the page's order of options.
@@ -529,6 +529,12 @@ L0:
                     ObjEleInput = MyIE.GetElementByTagAlt(ObjDoc, "INPUT", "ご購入手続き")
                 End If
                 If ObjEleInput Is Nothing Then
+                    ObjEleInput = MyIE.GetElementByTagAlt(ObjDoc, "INPUT", "クイック購入手続きへ")
+                End If
+                If ObjEleInput Is Nothing Then
+                    ObjEleInput = MyIE.GetElementByTagAlt(ObjDoc, "INPUT", "かんたん購入")
+                End If
+                If ObjEleInput Is Nothing Then
                     ObjEleInput = MyIE.GetElementByName(ObjDoc, "submit", 0)
                 End If
             End If
@@ -565,6 +571,7 @@ L0:
             End If
             ObjEleInput.InvokeMember("Click")
             Html = Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOut)
+            ObjDoc = ObjIE.Document
             ObjEleInput = MyIE.GetElementByIDWait(ObjDoc, "submit-button", TimeOut)
             If ObjEleInput Is Nothing = True Then
                 PrintC("x not found submit button in send to", True)
@@ -1250,8 +1257,8 @@ End1:
                 Next
                 '
                 StartTime2 = Environment.TickCount
-                ' Presses the confirm button again while the URL still contains "change". There is
-                ' no time limit here; the loop ends when the URL changes or the button is gone.
+                ' Presses the confirm button again while the URL still contains "change". The loop
+                ' ends when the URL changes, the button is gone, or TimeOut passes.
                 Do
                     ObjEle = MyIE.GetElementByID(ObjDoc, "confirmBtn")
                     If ObjEle Is Nothing Then
@@ -1268,7 +1275,7 @@ End1:
                     End If
                     WaitTime(500)
                     ObjDoc = ObjIE.Document
-                Loop
+                Loop While TimeOut >= Environment.TickCount - StartTime2
             End If
         End If
 batch1:
@@ -1793,6 +1800,7 @@ L7:
             If InStr(1, Html, "注文が重複しています") Then
                 StartTime = Environment.TickCount
                 Do
+                    ObjDoc = ObjIE.Document
                     ObjEle = MyIE.GetElementByName(ObjDoc, "forcePlaceOrder", 0)
                     If ObjEle Is Nothing = False Then
                         Exit Do
@@ -1815,6 +1823,7 @@ L7:
                 PrintC("o push order overlap button", True)
             End If
             If FlgMode2 = True Then
+                ObjDoc = ObjIE.Document
                 ObjEle = MyIE.GetElementByName(ObjDoc, "placeYourOrder1", 0)
                 If ObjEle Is Nothing Then
                     Cause = "注文確定ボタンが見つかりません。"
@@ -1841,6 +1850,7 @@ L7:
                     PrintC("x Failure can't cart in", True)
                     Return False
                 End If
+                ObjDoc = ObjIE.Document
                 ObjEle = MyIE.GetElementByID(ObjDoc, "hlb-ptc-btn-native")
                 If ObjEle Is Nothing Then
                     Cause = "レジに進むボタンが見つかりません。"
@@ -1853,6 +1863,7 @@ L7:
                 SiteLogin_Amazon(ObjIE, Cause, UserID, UserPW, TimeOut)
                 '新デザインお届け先選択
                 Html = Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOut)
+                ObjDoc = ObjIE.Document
                 ' The address, gift-wrap and shipping-option screens each appear only sometimes.
                 ' The first matching element moves past each one, with up to 15000 ms per screen.
                 If InStr(1, Html, "住所の選択") <> 0 Then
@@ -1868,6 +1879,7 @@ L7:
                 End If
                 'ギフト包装選択
                 If InStr(1, Html, "ギフト包装を選択") <> 0 Then
+                    ObjDoc = ObjIE.Document
                     ObjEle = MyIE.GetElementByAttributeWait(ObjDoc, "type", "submit", 15000)
                     If ObjEle Is Nothing Then
                         Cause = "ギフト包装選択画面から移行できません。"
@@ -1880,6 +1892,7 @@ L7:
                 End If
                 '新デザインオプション選択
                 If InStr(1, Html, "配送オプションを選んで") <> 0 Then
+                    ObjDoc = ObjIE.Document
                     ObjEle = MyIE.GetElementByAttributeWait(ObjDoc, "type", "submit", 15000)
                     If ObjEle Is Nothing Then
                         Cause = "発送オプションと配送オプション画面から移行できません。"
@@ -1894,6 +1907,7 @@ L7:
                 If IsDbg = True Then
                     MyFil.WriteText(AppPath & "\Xml\AmazonCoJpOrder.txt", Html)
                 End If
+                ObjDoc = ObjIE.Document
                 ObjEle = MyIE.GetElementByName(ObjDoc, "placeYourOrder1", 0)
                 If ObjEle Is Nothing Then
                     Cause = "注文確定ボタンが見つかりません。"
@@ -2023,6 +2037,7 @@ L0:
             ObjDoc.Forms(0).InvokeMember("submit")
             PrintC("o push continue button", True)
             Html = OrderWaitShift(ObjIE, ReturnUrl, TimeOut)
+            ObjDoc = ObjIE.Document
         End If
         ObjEleInput = MyIE.GetElementByIDWait(ObjDoc, "ap_password", TimeOut)
         If ObjEleInput Is Nothing Then
@@ -2066,8 +2081,13 @@ L0:
         With FormAuth
             Dim StreamOut As System.IO.FileStream
             StreamOut = New System.IO.FileStream(StrFile, IO.FileMode.Open, IO.FileAccess.Read)
-            .PicAuth.Image = Image.FromStream(StreamOut)
-            StreamOut.Close()
+            Try
+                Using ImgSrc As Image = Image.FromStream(StreamOut)
+                    .PicAuth.Image = New Bitmap(ImgSrc)
+                End Using
+            Finally
+                StreamOut.Close()
+            End Try
             Dim FormWidth As Integer
             Dim FormHeght As Integer
             ' The form is at least 600 wide, and the picture is centred with a 4-pixel margin. A
@@ -2104,6 +2124,7 @@ L0:
                 Exit Sub
             End If
 
+            ObjDoc = ObjIE.Document
             ' Exact onclick match with no wildcards, waiting up to 15000 ms.
             ObjEleNext = MyIE.GetElementByAttributeWait(ObjDoc, "onclick", "deleteAllSubmit(0)", 15000)
             If Not ObjEleNext Is Nothing Then
