@@ -27,6 +27,7 @@ Module mShortCut
 	Public Function GetShortCutLink(ByVal FileName As String) As String
 		Dim WSH As IWshRuntimeLibrary.WshShell = Nothing
 		Dim Shortcut As IWshRuntimeLibrary.IWshShortcut = Nothing
+		Dim UrlShortcut As IWshRuntimeLibrary.IWshURLShortcut = Nothing
 		
 		If Not System.IO.File.Exists(FileName) Then Return ""
 		'拡張子がショートカット以外の場合はリンクがない
@@ -39,6 +40,11 @@ Module mShortCut
 
 	    Try
 	        WSH = CType(CreateObject("WScript.Shell"), IWshRuntimeLibrary.WshShell)
+	        If System.IO.Path.GetExtension(FileName).ToLower() = ".url" Then
+	            UrlShortcut = CType(WSH.CreateShortcut(FileName), IWshRuntimeLibrary.IWshURLShortcut)
+	            Console.WriteLine(FileName + "のリンク先:")
+	            Return UrlShortcut.TargetPath
+	        End If
 	        Shortcut = CType(WSH.CreateShortcut(FileName), IWshRuntimeLibrary.IWshShortcut)
 	        Console.WriteLine(FileName + "のリンク先:")
 	        Return Shortcut.TargetPath
@@ -47,6 +53,9 @@ Module mShortCut
 	    Finally
 	        If Not (Shortcut Is Nothing) Then
 	            Marshal.ReleaseComObject(Shortcut)
+	        End If
+	        If Not (UrlShortcut Is Nothing) Then
+	            Marshal.ReleaseComObject(UrlShortcut)
 	        End If
 	        If Not (WSH Is Nothing) Then
 	            Marshal.ReleaseComObject(WSH)

@@ -1,5 +1,5 @@
-' Stand-in for the COM library IWshRuntimeLibrary ("Windows Script Host Object Model"): WshShell.CreateShortcut
-' and IWshShortcut, as src/mShortCut.vb uses them. Save writes a freedesktop launcher ([Desktop Entry], UTF-8) at
+' Stand-in for the COM library IWshRuntimeLibrary ("Windows Script Host Object Model"): WshShell.CreateShortcut,
+' IWshShortcut and IWshURLShortcut, as src/mShortCut.vb uses them. Save writes a freedesktop launcher ([Desktop Entry], UTF-8) at
 ' the shortcut's path instead of a .lnk: Exec= target and arguments (a .exe target is started with mono, with
 ' MONO_IOMAP=all for its backslash paths), Path= working folder, Comment= description, Name= the file's name.
 ' CreateShortcut on an existing launcher (or .url file) reads it back.
@@ -18,6 +18,10 @@ Namespace IWshRuntimeLibrary
 		Sub Save()
 	End Interface
 
+	Public Interface IWshURLShortcut
+		Property TargetPath As String
+	End Interface
+
 	<Runtime.InteropServices.ProgId("WScript.Shell")>
 	Public Class WshShell
 		Public Function CreateShortcut(PathLink As String) As Object
@@ -26,8 +30,8 @@ Namespace IWshRuntimeLibrary
 	End Class
 
 	Public Class WshShortcut
-		Implements IWshShortcut
-		Public Property TargetPath As String = "" Implements IWshShortcut.TargetPath
+		Implements IWshShortcut, IWshURLShortcut
+		Public Property TargetPath As String = "" Implements IWshShortcut.TargetPath, IWshURLShortcut.TargetPath
 		Public Property Arguments As String = "" Implements IWshShortcut.Arguments
 		Public Property WorkingDirectory As String = "" Implements IWshShortcut.WorkingDirectory
 		Public Property Hotkey As String = "" Implements IWshShortcut.Hotkey
