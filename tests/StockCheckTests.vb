@@ -388,6 +388,30 @@ Public Class StockCheckTests
     End Sub
 
     <Fact>
+    Public Sub CsvImportReadsQuotedCellsAndLogsAQuantityOrCountOutOfRange()
+        Dim Csv As String = IO.Path.Combine(S.Root, "range.csv")
+        Dim LogFile As String = MyCom.DataPath & "\インポートエラーログ.Txt"
+        For Each Bad As String() In {New String() {"1", "0", "注文個数"}, New String() {"99999999999", "1", "注文回数"}}    ' 回数, 個数, the logged name
+            File.WriteAllText(Csv, "番号,有効,サイト名,商品名,条件,指定価格,回数,個数,動作,監視間隔,アラーム,URL" & vbCrLf &
+                                   "0,○,,""商品A, 限定版"",<,2000,1,2,メール送信,低速,×," & BOOKS_A & vbCrLf &
+                                   "1,○,,,∞,," & Bad(0) & "," & Bad(1) & ",メール送信,低速,×," & BOOKS_B & vbCrLf, Text.Encoding.GetEncoding(932))
+            Dim Shown As List(Of String) = S.Boxes(Sub()
+                                                       Order.ListTask = Nothing
+                                                       Dim Imp As New FormImport
+                                                       Imp.TaskList_Import(Csv)
+                                                   End Sub)
+            Try
+                Assert.Contains(Shown, Function(T) T.Contains("CSVファイルインポート時にエラーが発生しました。"))
+                Assert.Equal({"TalveBex検証用 楽天ブックス商品A"}, Order.ListTask.Select(Function(T) T.Title).ToArray())
+                Assert.Equal({2000D, 2D}, {Order.ListTask(0).BuyPrice, CDec(Order.ListTask(0).OrderQuant)})
+                Assert.Contains(Bad(2) & "は、""1""以上の整数で設定してください。", File.ReadAllText(LogFile))
+            Finally
+                File.Delete(LogFile)
+            End Try
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TestMailArrivesAndAWrongHostGivesTheFailureMessage()
         Dim Send As Reflection.MethodInfo = GetType(FormOption).GetMethod("ButtonTestSendMail_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Dim Sent As Integer = MailCount()

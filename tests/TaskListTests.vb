@@ -74,6 +74,17 @@ Public Class TaskListTests
         Assert.Equal(0, Main.GridTask.RowCount)
     End Sub
 
+    <Fact>
+    Public Sub AltArrowsWithNoRowSelectedLeaveTheListAsItIs()
+        For Each Key As Keys In {Keys.Up, Keys.Down}
+            FillList()
+            Main.GridTask.ClearSelection()                                      ' Ctrl+click on the one selected row
+            GetType(FormMain).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(Main, {New KeyEventArgs(Keys.Alt Or Key)})
+            Assert.Equal("ｂ,Ａ,ｃ,Ｄ,e", Titles())
+        Next
+    End Sub
+
     ' The range menu's ItemClicked, as the menu raises it for a clicked entry (Mono's PerformClick
     ' does not reach a context menu's ItemClicked).
     Private Shared Sub ClickRange(Name As String)
