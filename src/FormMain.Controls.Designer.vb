@@ -1,6 +1,60 @@
 Partial Class FormMain
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents MenuItemPaste As ToolStripMenuItem
+    Friend WithEvents TextCons As TextBox
+    Friend WithEvents SplitContainerMain As SplitContainer
+    Public WithEvents GridTask As DataGridView
+    Friend WithEvents MenuTaskList As ContextMenuStrip
+    Friend WithEvents MenuItemOpenAddTask As ToolStripMenuItem
+    Friend WithEvents MenuItemChangeEnable As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripSeparator
+    Friend WithEvents MenuItemUp As ToolStripMenuItem
+    Friend WithEvents MenuItemDown As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As ToolStripSeparator
+    Friend WithEvents MenuItemRemove As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
+    Friend WithEvents MenuItemBrowseInline As ToolStripMenuItem
+    Friend WithEvents MenuItemBrowseExternal As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem8 As ToolStripSeparator
+    Friend WithEvents MenuItemReport As ToolStripMenuItem
+    Friend WithEvents TextImport As TextBox
+    Friend WithEvents WebMain As ExControl.ExWebBrowser
+    Friend WithEvents 準備ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DialogSetupImport As OpenFileDialog
+    Friend WithEvents 使い方ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SBar As StatusStrip
+    Friend WithEvents TsLabelBusy As ToolStripStatusLabel
+    Friend WithEvents TsLabelMark As ToolStripStatusLabel
+    Friend WithEvents TsLabelStatus As ToolStripStatusLabel
+    Friend WithEvents TsButtonOption As ToolStripButton
+    Public WithEvents TBar As ToolStrip
+    Friend WithEvents TsButtonWindowShade As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents TsButtonTimer As ToolStripButton
+    Friend WithEvents TsButtonShutdown As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents TsButtonConsole As ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents TsSplitButtonTask As ToolStripSplitButton
+    Friend WithEvents 注文済のタスクを全て削除ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
+    Friend WithEvents 全タスクを保留解除有効にするToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 全タスクを保留にするToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
+    Friend WithEvents ソート状態ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート在庫ありToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート在庫なしToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソートショップ毎ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート商品名ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート価格が安いToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート価格が高いToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ソート動作ToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents インポートウィンドウを開くToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+
     Friend WithEvents TsSplitButtonHelp As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents タスク登録ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents QAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
