@@ -69,8 +69,8 @@ Public Class FormImport
         Dim hErr As Boolean
         Dim Temp As String
 
-        Dim TaskCount As Integer
-        Dim StockTemp As Integer
+        Dim TaskIndex As Integer
+        Dim ImportCount As Integer
         Dim LogFile As String
 
         ' This must be the same file name that PrintCsvError writes to, because this path is what
@@ -236,24 +236,24 @@ Public Class FormImport
             NewTask.AffiliateUrl = DataAmzn(0).AffiliateUrl
             ' A negative result means no task matches this site and URL, so one is appended.
             ' Otherwise the matching task is overwritten.
-            TaskCount = Order_ListGetNumber(NewTask.Site, NewTask.CheckPageURL)
-            If TaskCount < 0 Then
+            TaskIndex = Order_ListGetNumber(NewTask.Site, NewTask.CheckPageURL)
+            If TaskIndex < 0 Then
                 If IsNothing(ListTask) Then
                     ReDim ListTask(0)
                 Else
                     ReDim Preserve ListTask(UBound(ListTask) + 1)
                 End If
-                TaskCount = UBound(ListTask)
+                TaskIndex = UBound(ListTask)
             End If
 
-            ListTask(TaskCount) = NewTask
-            StockTemp = StockTemp + 1
+            ListTask(TaskIndex) = NewTask
+            ImportCount = ImportCount + 1
 
             Order_DispTask()
             ' PBar.Maximum is UBound, and i goes up to UBound - 1; ProcessFinish then fills the
             ' bar.
             PBar.Value = i
-            LabelProgress.Text = ListTask(TaskCount).Title & " / " & ListTask(TaskCount).Site
+            LabelProgress.Text = ListTask(TaskIndex).Title & " / " & ListTask(TaskIndex).Site
             ' This lets Cancel and FormClosing run during the loop, so IsProcessing can be cleared
             ' before the check below.
             Application.DoEvents()
@@ -266,8 +266,8 @@ Public Class FormImport
             MsgBox("CSVファイルインポート時にエラーが発生しました。", vbExclamation)
             DispByEditor(LogFile, True, "WZ", "")
         Else
-            MsgBox("""" & FileName & """ から、" & StockTemp & " 件のタスクをインポートしました。", vbInformation)
-            LabelProgress.Text = StockTemp & " 件のタスクをインポートしました。"
+            MsgBox("""" & FileName & """ から、" & ImportCount & " 件のタスクをインポートしました。", vbInformation)
+            LabelProgress.Text = ImportCount & " 件のタスクをインポートしました。"
         End If
     End Sub
 

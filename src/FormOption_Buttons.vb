@@ -50,7 +50,7 @@ Partial Public Class FormOption
             Exit Sub
         End If
 
-        Dim strFromsArray As String = MyMal.Mail_JoinCommandLine(TextMailFrAddress.Text, TextAuthAccount.Text, TextAuthPassword.Text, ComboAuth.Text)
+        Dim strFrom As String = MyMal.Mail_JoinCommandLine(TextMailFrAddress.Text, TextAuthAccount.Text, TextAuthPassword.Text, ComboAuth.Text)
         Dim strTos As String = TextMailToAddress.Text
         If CheckMailIsText.Checked Then
             Message &= "おめでとうございます。" & vbCrLf & "ショップディンドンのテストメール送信に成功しました。" & vbCrLf & vbCrLf
@@ -71,7 +71,7 @@ Partial Public Class FormOption
 
         ' Server, port and timeout are joined with colons into one argument, for example
         ' smtp.example:587:30. The HTML flag is the inverse of the plain-text checkbox.
-        Dim strErr As String = MyMal.Send(TextMailSMTP.Text & ":" & TextMailPort.Text & ":" & UpDownMailTimeOut.Text, strFromsArray, strTos, "[TalveBex] テストメール", Message, CheckUseSSL.Checked, "", Not CheckMailIsText.Checked, Dbg)
+        Dim strErr As String = MyMal.Send(TextMailSMTP.Text & ":" & TextMailPort.Text & ":" & UpDownMailTimeOut.Text, strFrom, strTos, "[TalveBex] テストメール", Message, CheckUseSSL.Checked, "", Not CheckMailIsText.Checked, Dbg)
         LabelTest.Visible = False
         LabelTest.Refresh()
 

@@ -59,7 +59,7 @@ Partial Public Class FormOption
     Private Sub ButtonApply_Click(sender As Object, e As EventArgs) Handles _
         ButtonApply_0.Click, ButtonApply_1.Click, ButtonApply_2.Click
 
-        Dim mailSmtpOld As String
+        Dim proxyOld As String
         Dim uaChanged As Boolean
         Dim iexpConnectPerProcessOld As Integer
         Dim uaOld As String
@@ -123,7 +123,7 @@ Partial Public Class FormOption
         OptReportMail = CheckReportMail.Checked
 
         'プロキシの影響でWEBにアクセスできなくなった場合
-        mailSmtpOld = OptProxy
+        proxyOld = OptProxy
         ' The proxy is stored as "address:port", with a leading "*" when the checkbox is off, e.g.
         ' "*proxy.xxxx.xx.jp:8080". The address is kept while the proxy is unused. Because the
         ' whole string is compared, toggling only the checkbox also counts as a change.
@@ -133,7 +133,7 @@ Partial Public Class FormOption
         End If
         ' The restart is only recorded here and carried out after SaveInit. This lets both prompts
         ' be shown and the new values be saved first.
-        If OptProxy <> mailSmtpOld Then
+        If OptProxy <> proxyOld Then
             If MsgBox("プロキシサーバーの設定が変更されましたので、TalveBex を再起動して下さい。" & vbCrLf & vbCrLf _
                       & "また、もしもTalveBexからショッピングサイトにアクセスできなくなった場合は一度プロキシサーバーを使用しない設定に戻して下さい。" & vbCrLf & vbCrLf _
                       & "今すぐ再起動しますか？", vbQuestion + vbYesNo) = vbYes Then restart = True

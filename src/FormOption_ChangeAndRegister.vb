@@ -153,12 +153,12 @@ Partial Public Class FormOption
         Return True
     End Function
     Private Sub CheckPeriod_CheckedChanged(sender As Object, e As EventArgs) Handles CheckUsePeriod.CheckedChanged
-        Dim FlagStart As Boolean = CheckUsePeriod.Checked
+        Dim FlagUsePeriod As Boolean = CheckUsePeriod.Checked
         ' The start picker stays disabled whether or not a period is used. Only the final time is
         ' editable.
         DtPickerStart.Enabled = False
-        DtPickerFinal.Enabled = FlagStart
-        LabelPeriod.Enabled = FlagStart
+        DtPickerFinal.Enabled = FlagUsePeriod
+        LabelPeriod.Enabled = FlagUsePeriod
     End Sub
     ''' <summary>
     ''' Offsets count from the start picker's value, not from the current final value, and the
@@ -185,10 +185,10 @@ Partial Public Class FormOption
     Private Sub ButtonUserAgentDefault_Click(sender As Object, e As EventArgs) Handles ButtonUserAgentDefault.Click
         ' WebBrowser_GetModeIE leaves its result in MyWeb.UserAgent. The old value is put back so
         ' only the text box changes until Apply.
-        Dim UseAgentBuffer As String = MyWeb.UserAgent
+        Dim UserAgentBuffer As String = MyWeb.UserAgent
         MyIE.WebBrowser_GetModeIE()
         TextUserAgent.Text = MyWeb.UserAgent
-        MyWeb.UserAgent = UseAgentBuffer
+        MyWeb.UserAgent = UserAgentBuffer
     End Sub
     Private Sub ButtonUserAgentSample_Click(sender As Object, e As EventArgs) Handles ButtonUserAgentSample.Click
         MySys.Browser_OpenByExternal(MySys.GetAppFolder("IE") & "\iexplore.exe", "https://testpage.jp/tool/ip_user_agent.php")

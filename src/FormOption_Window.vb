@@ -328,13 +328,13 @@ Partial Public Class FormOption
         ' Adding the picture's Top maps the click into the coordinates of the groups. For example,
         ' Top 40 and e.Y 100 give 140. This only lines up while the sidebar and the groups share
         ' one container.
-        Dim x As Integer = CType(sender, PictureBox).Top
+        Dim OffsetY As Integer = CType(sender, PictureBox).Top
         Dim y As Integer
 
         Select Case CType(sender, PictureBox).Name
             Case "PictureSideBarTaskAdd"
                 'タスク登録
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.ButtonBrowse.Top AndAlso y <= Me.ButtonBrowse.Bottom Then
                     sURL = "/Page_2_AddTask.htm#Task_ItemInformation"
 
@@ -354,7 +354,7 @@ Partial Public Class FormOption
                 '効果音設定
                 '内蔵ブラウザ設定
                 'コマンドライン設定
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.GroupTour.Top AndAlso y <= Me.GroupTour.Bottom Then
                     sURL = "/Page_6_Option.htm#Style"
 
@@ -378,7 +378,7 @@ Partial Public Class FormOption
                 'メール処理設定
                 'シェル拡張設定
                 'プロキシ設定
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.GroupMail.Top AndAlso y <= Me.GroupMail.Bottom Then
                     sURL = "/Page_6_Option.htm#Mail"
 
@@ -423,14 +423,14 @@ Partial Public Class FormOption
     ''' </summary>
     Private Sub PictureSidebar_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureSideBarAccount.MouseMove, PictureSideBarNetwork.MouseMove, PictureSideBarOption.MouseMove, PictureSideBarTaskAdd.MouseMove
         Dim bReturn As Boolean = False
-        Dim x As Integer = CType(sender, PictureBox).Top
+        Dim OffsetY As Integer = CType(sender, PictureBox).Top
         Dim y As Integer
 
         Select Case CType(sender, PictureBox).Name
             Case "PictureSideBarTaskAdd"
                 'タスク登録
 
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.ButtonBrowse.Top AndAlso y <= Me.ButtonBrowse.Bottom Then
                     bReturn = True
 
@@ -450,7 +450,7 @@ Partial Public Class FormOption
                 '効果音設定
                 '内蔵ブラウザ設定
                 'コマンドライン設定
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.GroupTour.Top AndAlso y <= Me.GroupTour.Bottom Then
                     bReturn = True
 
@@ -474,7 +474,7 @@ Partial Public Class FormOption
                 'メール処理設定
                 'シェル拡張設定
                 'プロキシ設定
-                y = e.Y + x
+                y = e.Y + OffsetY
                 If y >= Me.GroupMail.Top AndAlso y <= Me.GroupMail.Bottom Then
                     bReturn = True
 

@@ -60,11 +60,11 @@ Module MyIE
     Public Sub Post(ByVal Obj As WebBrowser, ByVal Url As String, ByVal Pst As String, ByVal Hed As String)
         ' Navigate expects each extra header line to end with CRLF.
         Hed += ControlChars.CrLf
-        Dim Log As Byte() = New Byte(Len(Pst) - 1) {}
+        Dim PostData As Byte() = New Byte(Len(Pst) - 1) {}
         ' Code page 932 is Shift_JIS, so the server must decode the form body as Shift_JIS.
         ' Non-empty post data makes Navigate send a POST.
-        Log = Encoding.GetEncoding(932).GetBytes(Pst)
-        Obj.Navigate(Url, "", Log, Hed)
+        PostData = Encoding.GetEncoding(932).GetBytes(Pst)
+        Obj.Navigate(Url, "", PostData, Hed)
     End Sub
 
     ''' <summary>
@@ -1054,12 +1054,12 @@ L0:
         Dim Buffer As New StringBuilder(4096)
         Dim Size As Integer = 4095
         ' The buffer holds 4096 characters, and Size tells the API how much it may use.
-        Dim AA As String = CStr(API.InternetGetCookie(Url, Nam, Buffer, Size))
-        If Not CBool(AA) AndAlso Size > 4095 Then
+        Dim Found As Boolean = API.InternetGetCookie(Url, Nam, Buffer, Size)
+        If Not Found AndAlso Size > 4095 Then
             Buffer = New StringBuilder(Size + 1)
-            AA = CStr(API.InternetGetCookie(Url, Nam, Buffer, Size))
+            Found = API.InternetGetCookie(Url, Nam, Buffer, Size)
         End If
-        If Not CBool(AA) Then Return New String() {}
+        If Not Found Then Return New String() {}
         ' The cookie string is "a=1; b=x=y". Only the first "=" becomes a tab, so the result is
         ' {"a<TAB>1", "b<TAB>x=y"} and values containing "=" stay whole.
         Dim Buff = Split(Buffer.ToString, "; ")

@@ -404,8 +404,8 @@ Module Order
                     CntTask += 1
                 End If
                 If (CInt(.IntervalLevel) <= 1) Then
-                    Dim CntKeep As Integer = Site.SiteGet_Index(.Site)
-                    .Interval = Site.DataSite(CntKeep).RapidInterval
+                    Dim SiteIdx As Integer = Site.SiteGet_Index(.Site)
+                    .Interval = Site.DataSite(SiteIdx).RapidInterval
                 Else
                     .Interval = CInt(.IntervalLevel)
                 End If
@@ -780,7 +780,7 @@ Module Order
                             If (1 < .OrderCount) Then .OrderCount = 1
                         End If
 
-                        CollectInterval(.IntervalLevel, .Interval)
+                        CorrectInterval(.IntervalLevel, .Interval)
                     End With
                 Next
             Else
@@ -1128,7 +1128,7 @@ ErrorHandle:
         Return True
     End Function
 
-    Public Sub CollectInterval(ByRef Lvl As INTERVAL_LEVEL, ByRef Num As Integer)           ' INTのチェック用関数
+    Public Sub CorrectInterval(ByRef Lvl As INTERVAL_LEVEL, ByRef Num As Integer)           ' INTのチェック用関数
         Select Case Num
             Case 1 : Num = 1
             Case 10 : Num = 10
@@ -1181,11 +1181,11 @@ ErrorHandle:
     End Sub
     Public Sub Order_DispTaskLine(Tsk As Integer, Optional FlgCur As Boolean = False, Optional FlgVis As Boolean = True)                 ' タスク1行の表示を反映する（メインより呼ばれる）
         With FormMain.GridTask.Rows(Tsk)
-            Dim ttpText As String
+            Dim CellText As String
             Dim ToolTipText As String = ""
 
-            Dim TaskList As TYPE_TASK
-            TaskList = ListTask(Tsk)
+            Dim ThisTask As TYPE_TASK
+            ThisTask = ListTask(Tsk)
 
             If FlgVis Then
                 FormMain.GridTask.Visible = False
@@ -1194,17 +1194,17 @@ ErrorHandle:
 
 
             With .Cells("tENABLED")
-                .Value = If(TaskList.Enabled,
+                .Value = If(ThisTask.Enabled,
                             My.Resources.TASK_ENABLE,
                             My.Resources.TASK_DISABLE)
-                If TaskList.Enabled Then
+                If ThisTask.Enabled Then
                     .ToolTipText = "タスクは有効です。監視対象になっています。"
                 Else
                     .ToolTipText = "タスクは無効です。保留状態になっています。ここをクリックすると有効にする事ができます。"
                 End If
             End With
 
-            Select Case TaskList.Status   ' 現在の状況
+            Select Case ThisTask.Status   ' 現在の状況
                 Case STATUS.HALT
                     ToolTipText = "巡回を停止しています。"
                     .Cells("tSTATUS").Value = My.Resources.STATUS_HALT
@@ -1226,11 +1226,11 @@ ErrorHandle:
             .Cells("tCOUNT").Value = Order_ListGetNextTimeString(Tsk)
 
 
-            .Cells("tSTOCK").Value = Choose(TaskList.Stock + 1,                           ' 現在の入荷状況
+            .Cells("tSTOCK").Value = Choose(ThisTask.Stock + 1,                           ' 現在の入荷状況
                 My.Resources.AVAILABLE_POSSIBLE,
                 My.Resources.AVAILABLE_IMPOSSIBLE,
                 My.Resources.AVAILABLE_UNKNOWN)
-            Select Case TaskList.Stock
+            Select Case ThisTask.Stock
                 Case ORDER.STOCK.ORDER_POSSIBLE
                     ToolTipText = "今すぐ注文可能な状態です。"
                 Case ORDER.STOCK.ORDER_IMPOSSIBLE
@@ -1240,69 +1240,69 @@ ErrorHandle:
             End Select
             .Cells("tSTOCK").ToolTipText = ToolTipText
 
-            .Cells("tSITE").Value = FormMain.ImageListGridSite.Images(DataSite(SiteGet_Index(TaskList.Site)).Key)
-            .Cells("tSITE").ToolTipText = DataSite(SiteGet_Index(TaskList.Site)).Name
+            .Cells("tSITE").Value = FormMain.ImageListGridSite.Images(DataSite(SiteGet_Index(ThisTask.Site)).Key)
+            .Cells("tSITE").ToolTipText = DataSite(SiteGet_Index(ThisTask.Site)).Name
 
-            .Cells("tTITLE").Value = TaskList.Title
-            .Cells("tTITLE").ToolTipText = TaskList.Title
+            .Cells("tTITLE").Value = ThisTask.Title
+            .Cells("tTITLE").ToolTipText = ThisTask.Title
 
-            .Cells("tPRICE").Value = If(CDec(0) <= TaskList.Price,                        ' 現在の値段
-                CDec(TaskList.Price),
+            .Cells("tPRICE").Value = If(CDec(0) <= ThisTask.Price,                        ' 現在の値段
+                CDec(ThisTask.Price),
                 "---")
-            If TaskList.Price < 0 Then ' 価格は未定です。
+            If ThisTask.Price < 0 Then ' 価格は未定です。
                 ToolTipText = "販売価格は不明です。"
             Else ' 価格は \～～～　です。
-                ToolTipText = "販売価格は、" & "\" & Format(CDec(TaskList.Price), "#,##0")
+                ToolTipText = "販売価格は、" & "\" & Format(CDec(ThisTask.Price), "#,##0")
             End If
             .Cells("tPRICE").ToolTipText = ToolTipText
 
 
-            If CDec(0) < TaskList.BuyPrice Then ' 希望価格はずれはマイナスプラスの印を
-                .Cells("tCONDITION").Value = "≦ " & Format(Math.Abs(TaskList.BuyPrice), "\ #,##0")
-                ToolTipText = "価格が、 " & Format(TaskList.BuyPrice, "#,##0 円") & " 以下（同値含む）になったら注文します。"
-            ElseIf TaskList.BuyPrice < 0 Then
-                .Cells("tCONDITION").Value = "≧ " & Format(Math.Abs(TaskList.BuyPrice), "\ #,##0")
-                ToolTipText = "価格が、 " & Format(TaskList.BuyPrice, "#,##0 円") & " 以上（同値含む）になったら注文します。"
+            If CDec(0) < ThisTask.BuyPrice Then ' 希望価格はずれはマイナスプラスの印を
+                .Cells("tCONDITION").Value = "≦ " & Format(Math.Abs(ThisTask.BuyPrice), "\ #,##0")
+                ToolTipText = "価格が、 " & Format(ThisTask.BuyPrice, "#,##0 円") & " 以下（同値含む）になったら注文します。"
+            ElseIf ThisTask.BuyPrice < 0 Then
+                .Cells("tCONDITION").Value = "≧ " & Format(Math.Abs(ThisTask.BuyPrice), "\ #,##0")
+                ToolTipText = "価格が、 " & Format(ThisTask.BuyPrice, "#,##0 円") & " 以上（同値含む）になったら注文します。"
             Else
                 .Cells("tCONDITION").Value = "∞"
                 ToolTipText = "入荷次第、値段に関係なく注文します。"
             End If
             .Cells("tCONDITION").ToolTipText = ToolTipText
 
-            If TaskList.UsePeriod Then
-                .Cells("tPERIOD").Value = "～" & Format(TaskList.PeriodFinal, "yyyy年M月d日 HH:mm")      ' 期間設定
-                ToolTipText = Format(TaskList.PeriodFinal, "yyyy年 M月 d日 HH時 mm分") & "で、監視を終了します。"
+            If ThisTask.UsePeriod Then
+                .Cells("tPERIOD").Value = "～" & Format(ThisTask.PeriodFinal, "yyyy年M月d日 HH:mm")      ' 期間設定
+                ToolTipText = Format(ThisTask.PeriodFinal, "yyyy年 M月 d日 HH時 mm分") & "で、監視を終了します。"
             Else
                 .Cells("tPERIOD").Value = "∞"      ' 期間：通常表示なし　
                 ToolTipText = "監視期間は設定されていません。"
             End If
             .Cells("tPERIOD").ToolTipText = ToolTipText
 
-            If TaskList.Action = ACTION.AUTO Then
-                ttpText = CStr(TaskList.OrderCount)                                         ' 注文回数
+            If ThisTask.Action = ACTION.AUTO Then
+                CellText = CStr(ThisTask.OrderCount)                                         ' 注文回数
 
-                ToolTipText = "残り注文回数は、" & TaskList.OrderCount & " 回です。"
+                ToolTipText = "残り注文回数は、" & ThisTask.OrderCount & " 回です。"
             Else
-                ttpText = "-"
+                CellText = "-"
                 ToolTipText = ""
             End If
-            .Cells("tTIMES").Value = ttpText
+            .Cells("tTIMES").Value = CellText
             .Cells("tTIMES").ToolTipText = ToolTipText
 
 
-            If TaskList.Action = ACTION.AUTO Then
-                ttpText = CStr(TaskList.OrderQuant)                                         ' 注文個数
+            If ThisTask.Action = ACTION.AUTO Then
+                CellText = CStr(ThisTask.OrderQuant)                                         ' 注文個数
 
-                ToolTipText = "注文個数は、" & TaskList.OrderQuant & " 個です。"
+                ToolTipText = "注文個数は、" & ThisTask.OrderQuant & " 個です。"
 
             Else
-                ttpText = "-"
+                CellText = "-"
                 ToolTipText = ""
             End If
-            .Cells("tQUANT").Value = ttpText
+            .Cells("tQUANT").Value = CellText
             .Cells("tQUANT").ToolTipText = ToolTipText
 
-            Select Case TaskList.Action
+            Select Case ThisTask.Action
                 Case ACTION.MESSAGE
                     ToolTipText = "条件成立時に、メッセージ表示します。"
                     .Cells("tACTION").Value = My.Resources.ACTION_MESSAGE
@@ -1315,7 +1315,7 @@ ErrorHandle:
             End Select
             .Cells("tACTION").ToolTipText = ToolTipText
 
-            Select Case TaskList.IntervalLevel
+            Select Case ThisTask.IntervalLevel
                 Case ORDER.INTERVAL_LEVEL.RAPID
                     ToolTipText = "最高速で監視を行います。"
                     .Cells("tINTERVAL").Value = My.Resources.INTERVAL_RAPID
@@ -1337,10 +1337,10 @@ ErrorHandle:
             End Select
             .Cells("tINTERVAL").ToolTipText = ToolTipText
 
-            .DefaultCellStyle.ForeColor = ColorTranslator.FromWin32(OptColor(If(TaskList.Enabled, 0, 1), 0))
-            .DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(If(TaskList.Enabled, 0, 1), 3))
-            .Cells("tCOUNT").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(TaskList.Enabled, 0, 1), 1))
-            .Cells("tPRICE").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(TaskList.Enabled, 0, 1), 2))
+            .DefaultCellStyle.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 0))
+            .DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 3))
+            .Cells("tCOUNT").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 1))
+            .Cells("tPRICE").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 2))
         End With
         If FlgVis Then FormMain.GridTask.Visible = True
         If FlgCur Then Order_DispTaskCursor(Tsk)

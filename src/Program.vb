@@ -882,35 +882,35 @@ Module Program
 
     Public Sub PrintReport(Optional ByVal Tsk As Integer = -1)
 
-        Dim Bufct As String = ""
+        Dim Buffer As String = ""
         ' With the default Tsk of -1, the SHOP and URL lines are left out.
         If Tsk >= 0 Then
-            Bufct = "・SHOP : " & Order.ListTask(Tsk).Site & vbCrLf
-            Bufct = Bufct & "・URL : " & Order.ListTask(Tsk).CheckPageURL & vbCrLf
+            Buffer = "・SHOP : " & Order.ListTask(Tsk).Site & vbCrLf
+            Buffer = Buffer & "・URL : " & Order.ListTask(Tsk).CheckPageURL & vbCrLf
         End If
-        Bufct = Bufct & "・" & MyCom.AppExeName & " : " & MyCom.Get_VersionShort() & vbCrLf
-        Bufct = Bufct & "・Windows : " & MySys.Windows_GetVersion(0, 0, 0, "") & vbCrLf
-        Bufct = Bufct & "・IE : " & MyIE.WebBrowser_GetVersionIE() & vbCrLf
-        Bufct = Bufct & "・BE : " & MyIE.ModeIE_BrowserEmulation & vbCrLf
-        Bufct = Bufct & "・DC : " & MyIE.ModeIE_DocumentCompatibleMode & vbCrLf
-        Bufct = Bufct & "・MAX : " & MyIE.ModeIE_MaxConnections & vbCrLf
-        Bufct = Bufct & "・EXE : " & MyCom.AppExeName & vbCrLf
-        Bufct = Bufct & "・報告時刻 : " & Format(Now, "yyyy/MM/dd(ddd) hh:mm:ss") & vbCrLf & vbCrLf
-        Bufct = Bufct & "・発生時刻 : " & vbCrLf & " [発生した時間がわかる場合記入して下さい]" & vbCrLf & vbCrLf
-        Bufct = Bufct & "・症状・問題点 : " & vbCrLf & " [発生した現象について記入して下さい]" & vbCrLf & vbCrLf
-        Bufct = Bufct & "・注文設定 : " & vbCrLf & " [注文時の支払い方法や、API・ポイント利用等について記入して下さい]" & vbCrLf & vbCrLf
-        Bufct = Bufct & "・再現手順 : " & vbCrLf & " [再現手順を出来る限り記入して下さい]" & vbCrLf & vbCrLf
-        Bufct = Bufct & "----------------------------------------------------------------" & vbCrLf
-        Bufct = Bufct & "↑ここから上をコピペして掲示板に投稿するか、メールなどでお知らせ下さい。" & vbCrLf & vbCrLf
-        Bufct = Bufct & "・なるべく詳細に報告して頂けると、解決が早くなりとても助かります。" & vbCrLf
-        Bufct = Bufct & "・ご面倒やご不便をおかけしますがよろしくお願いします。" & vbCrLf & vbCrLf
-        Bufct = Bufct & "掲示板URL = https://www.support-site.example/bbs/patio.cgi" & vbCrLf & vbCrLf
-        Bufct = Bufct & "----------------------------------------------------------------" & vbCrLf
-        Bufct = Bufct & "↓ここから下は設定ファイル" & vbCrLf
-        Bufct = Bufct & "----------------------------------------------------------------" & vbCrLf
+        Buffer = Buffer & "・" & MyCom.AppExeName & " : " & MyCom.Get_VersionShort() & vbCrLf
+        Buffer = Buffer & "・Windows : " & MySys.Windows_GetVersion(0, 0, 0, "") & vbCrLf
+        Buffer = Buffer & "・IE : " & MyIE.WebBrowser_GetVersionIE() & vbCrLf
+        Buffer = Buffer & "・BE : " & MyIE.ModeIE_BrowserEmulation & vbCrLf
+        Buffer = Buffer & "・DC : " & MyIE.ModeIE_DocumentCompatibleMode & vbCrLf
+        Buffer = Buffer & "・MAX : " & MyIE.ModeIE_MaxConnections & vbCrLf
+        Buffer = Buffer & "・EXE : " & MyCom.AppExeName & vbCrLf
+        Buffer = Buffer & "・報告時刻 : " & Format(Now, "yyyy/MM/dd(ddd) hh:mm:ss") & vbCrLf & vbCrLf
+        Buffer = Buffer & "・発生時刻 : " & vbCrLf & " [発生した時間がわかる場合記入して下さい]" & vbCrLf & vbCrLf
+        Buffer = Buffer & "・症状・問題点 : " & vbCrLf & " [発生した現象について記入して下さい]" & vbCrLf & vbCrLf
+        Buffer = Buffer & "・注文設定 : " & vbCrLf & " [注文時の支払い方法や、API・ポイント利用等について記入して下さい]" & vbCrLf & vbCrLf
+        Buffer = Buffer & "・再現手順 : " & vbCrLf & " [再現手順を出来る限り記入して下さい]" & vbCrLf & vbCrLf
+        Buffer = Buffer & "----------------------------------------------------------------" & vbCrLf
+        Buffer = Buffer & "↑ここから上をコピペして掲示板に投稿するか、メールなどでお知らせ下さい。" & vbCrLf & vbCrLf
+        Buffer = Buffer & "・なるべく詳細に報告して頂けると、解決が早くなりとても助かります。" & vbCrLf
+        Buffer = Buffer & "・ご面倒やご不便をおかけしますがよろしくお願いします。" & vbCrLf & vbCrLf
+        Buffer = Buffer & "掲示板URL = https://www.support-site.example/bbs/patio.cgi" & vbCrLf & vbCrLf
+        Buffer = Buffer & "----------------------------------------------------------------" & vbCrLf
+        Buffer = Buffer & "↓ここから下は設定ファイル" & vbCrLf
+        Buffer = Buffer & "----------------------------------------------------------------" & vbCrLf
 
         Dim FileName As String = MyCom.DataPath & "\報告用テキスト.txt"
-        MyFil.WriteText(FileName, Bufct, Nothing)
+        MyFil.WriteText(FileName, Buffer, Nothing)
 
         ' The settings are written into the same report file as the header text. Because FileName
         ' is set, mail addresses, account credentials and the Rakuten free text are left out.

@@ -1149,9 +1149,9 @@ L6:
         ' Login runs only when the URL contains "/login". Otherwise the flow goes straight on to
         ' End1.
         If ObjIE.Url.ToString Like "*/login*" Then
-            Dim StartTime3 As Integer
+            Dim i As Integer
             StartTime2 = Environment.TickCount
-            For StartTime3 = 0 To 9999
+            For i = 0 To 9999
                 ObjEleInput = MyIE.GetElementByName(ObjDoc, "u", 0)
                 If ObjEleInput Is Nothing = False Then
                     Exit For
@@ -2089,11 +2089,11 @@ L0:
                 StreamOut.Close()
             End Try
             Dim FormWidth As Integer
-            Dim FormHeght As Integer
+            Dim FormHeight As Integer
             ' The form is at least 600 wide, and the picture is centred with a 4-pixel margin. A
             ' 300×80 image gives a 304×84 picture at Left (600 - 304) \ 2 = 148.
             FormWidth = Math.Max(600, .PicAuth.Image.Width)
-            FormHeght = .PicAuth.Image.Height
+            FormHeight = .PicAuth.Image.Height
             .PicAuth.Size = New Size(.PicAuth.Image.Width + 4, .PicAuth.Image.Height + 4)
             .PicAuth.Left = (FormWidth - .PicAuth.Width) \ 2
             .ButtonApply.Top = .PicAuth.Top + .PicAuth.Height
