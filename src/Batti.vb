@@ -35,21 +35,21 @@ Module Batti
             ' never returns.
             If Url = "" AndAlso Id = "" Then Exit_Batti(BATTI_ERROR.MISSING_URL)
 
-            ' Fills DataAmzn(0), and the fields below are copied from it.
+            ' Fills DataAmzn(Site.OPT_HUMAN), and the fields below are copied from it.
             Order.Order_SetItemFromURL(Url)
-            .CheckPageURL = Access.DataAmzn(0).DetailPageURL
-            .AffiliateUrl = Access.DataAmzn(0).AffiliateUrl
+            .CheckPageURL = Access.DataAmzn(Site.OPT_HUMAN).DetailPageURL
+            .AffiliateUrl = Access.DataAmzn(Site.OPT_HUMAN).AffiliateUrl
             If .CheckPageURL = "" OrElse .AffiliateUrl = "" Then Exit_Batti(BATTI_ERROR.WRONG_ITEM)
-            .Title = Access.DataAmzn(0).ItemName
-            .Site = Access.DataAmzn(0).SiteIndex
-            .Code = Access.DataAmzn(0).ItemCode
+            .Title = Access.DataAmzn(Site.OPT_HUMAN).ItemName
+            .Site = Access.DataAmzn(Site.OPT_HUMAN).SiteIndex
+            .Code = Access.DataAmzn(Site.OPT_HUMAN).ItemCode
 
             ' サイトIDとパスワードの準備
             Id = MyCom.CommandLine_GetPullEqual("/id")
             Pw = MyCom.CommandLine_GetPullEqual("/pw")
             ' A command-line ID or password replaces the stored one only when it is given. A site
             ' not listed here gets no credential check.
-            Select Case Site.DataSite(Access.DataAmzn(0).SiteIndex).Name
+            Select Case Site.DataSite(Access.DataAmzn(Site.OPT_HUMAN).SiteIndex).Name
                 Case "オムニ７"
                     OptSevenUserID = If(Id = "", OptSevenUserID, Id)
                     OptSevenPW = If(Pw = "", OptSevenPW, Pw)
@@ -89,13 +89,13 @@ Module Batti
             ' 注文試行
             With ListTask(0)
                 ' A site with no case here, such as 楽天ビック, leaves RetBl False and ends with FAULT.
-                Select Case Site.DataSite(Access.DataAmzn(0).SiteIndex).Name
+                Select Case Site.DataSite(Access.DataAmzn(Site.OPT_HUMAN).SiteIndex).Name
                     Case "オムニ７"
                         RetBl = SiteOrder.AutoOrder_Omni7(.AffiliateUrl, .OrderQuant, Msg, Act)
                     Case "楽天ブックス"
-                        RetBl = SiteOrder.AutoOrder_Rakuten(.AffiliateUrl, .OrderQuant, Choice, Access.DataAmzn(0).TimeSale(0), Msg, Act)
+                        RetBl = SiteOrder.AutoOrder_Rakuten(.AffiliateUrl, .OrderQuant, Choice, Access.DataAmzn(Site.OPT_HUMAN).TimeSale(0), Msg, Act)
                     Case "楽天市場"
-                        RetBl = SiteOrder.AutoOrder_Rakuten(.AffiliateUrl, .OrderQuant, Choice, Access.DataAmzn(0).TimeSale(0), Msg, Act)
+                        RetBl = SiteOrder.AutoOrder_Rakuten(.AffiliateUrl, .OrderQuant, Choice, Access.DataAmzn(Site.OPT_HUMAN).TimeSale(0), Msg, Act)
                     Case "amazon.co.jp"
                         RetBl = SiteOrder.AutoOrder_Amazon(.AffiliateUrl, .OrderQuant, Msg, Act)
                 End Select

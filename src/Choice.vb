@@ -1,5 +1,5 @@
 ''' <summary>
-''' Reads DataAmzn(1).Choice as an ordered run of &lt;...&gt; tags: CHOICE first, then one group per
+''' Reads DataAmzn(OPT_CHECK).Choice as an ordered run of &lt;...&gt; tags: CHOICE first, then one group per
 ''' subject, ending at END or at the first empty tag.
 ''' </summary>
 Module Choice
@@ -134,7 +134,7 @@ L0:
 
     Private Function GetTag() As String
         ' Every call consumes one tag, so callers must read tags in exactly the order they appear.
-        Dim StrTag As String = MyStr.Get_StrEnclose(Access.DataAmzn(1).Choice, "<", ">", CntTag, 1)
+        Dim StrTag As String = MyStr.Get_StrEnclose(Access.DataAmzn(OPT_CHECK).Choice, "<", ">", CntTag, 1)
         CntTag += 1
         Return StrTag
     End Function

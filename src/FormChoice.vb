@@ -23,7 +23,7 @@ Public Class FormChoice
     End Sub
 
     Private Sub ButtonBrowse_Click(sender As Object, e As EventArgs) Handles ButtonBrowse.Click
-        Call MySys.Browser_OpenByExternal(OptBrowser, DataAmzn(1).AffiliateUrl)
+        Call MySys.Browser_OpenByExternal(OptBrowser, DataAmzn(OPT_CHECK).AffiliateUrl)
     End Sub
 
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click

@@ -227,7 +227,7 @@ Public Class FormImport
             NewTask.Title = DataAmzn(0).ItemName
             NewTask.Site = DataSite(DataAmzn(0).SiteIndex).Name
             NewTask.Code = DataAmzn(0).ItemCode
-            NewTask.Status = 0
+            NewTask.Status = STATUS.HALT
             NewTask.Stock = DataAmzn(0).Availability
             NewTask.LastTime = Now
             NewTask.LastTimeOrderSuccess = Nothing

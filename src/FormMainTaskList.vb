@@ -72,7 +72,7 @@ Partial Public Class FormMain
                     Status_Disp("""" & TaskTitle & """ を削除しました。", "ｉ", 5)
                 End If
             Case "MenuItemTaskReset"
-                ListTask(Num).Status = 0
+                ListTask(Num).Status = STATUS.HALT
                 Order_DispTaskLine(Num, True, False)
                 Status_Disp("""" & ListTask(Num).Title & """ の状態をリセットしました。", "ｉ", 5)
             Case "MenuItemBrowseInline"
@@ -150,7 +150,7 @@ Partial Public Class FormMain
                     Order_ListRemove(RangeList(tIndex), False)
                     Cnt += 1
                 Case "MenuItemRangeTaskReset" '履歴リセット
-                    ListTask(RangeList(tIndex)).Status = 0
+                    ListTask(RangeList(tIndex)).Status = STATUS.HALT
                     Cnt += 1
             End Select
         Next

@@ -33,18 +33,17 @@ Partial Public Class FormMain
                     ' Answering No skips the registry writes and keeps the program running.
                     Exit Select 'Selectから抜ける
                 End If
-                ' &H80000001 is HKEY_CURRENT_USER. Each value is keyed by this executable's name
-                ' under Internet Explorer's FeatureControl tree.
+                ' Each value is keyed by this executable's name under Internet Explorer's FeatureControl tree.
                 Dim RegPath As String = "Software\Microsoft\Internet Explorer\Main\FeatureControl\"
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_ALIGNED_TIMERS", AppExeName, 1, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_ALLOW_HIGHFREQ_TIMERS", AppExeName, 1, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_DISABLE_NAVIGATION_SOUNDS", AppExeName, 1, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_LEGACY_DISPPARAMS", AppExeName, 0, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_SCRIPTURL_MITIGATION", AppExeName, 1, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_BROWSER_EMULATION", AppExeName, 0, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_DOCUMENT_COMPATIBLE_MODE", AppExeName, 0, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_MAXCONNECTIONSPER1_0SERVER", AppExeName, 0, True)
-                MyReg.RegistrySet_DWORD(&H80000001UI, RegPath & "FEATURE_MAXCONNECTIONSPERSERVER", AppExeName, 0, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_ALIGNED_TIMERS", AppExeName, 1, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_ALLOW_HIGHFREQ_TIMERS", AppExeName, 1, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_DISABLE_NAVIGATION_SOUNDS", AppExeName, 1, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_LEGACY_DISPPARAMS", AppExeName, 0, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_SCRIPTURL_MITIGATION", AppExeName, 1, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_BROWSER_EMULATION", AppExeName, 0, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_DOCUMENT_COMPATIBLE_MODE", AppExeName, 0, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_MAXCONNECTIONSPER1_0SERVER", AppExeName, 0, True)
+                MyReg.RegistrySet_DWORD(MyReg.HKEY_CURRENT_USER, RegPath & "FEATURE_MAXCONNECTIONSPERSERVER", AppExeName, 0, True)
                 MessageBox.Show("レジストリを削除しました。", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End
         End Select
@@ -162,25 +161,25 @@ L_Exit:
         If e.Url = CType(sender, WebBrowser).Url Then
             FormDebug.TextURL.Text = WebMain.Url.ToString
             Dim Index As Integer = SiteCheck(WebMain.Url.ToString)
-            ' Slot 0 is cleared before parsing so details from the previous page never stay on
+            ' The OPT_HUMAN slot is cleared before parsing so details from the previous page never stay on
             ' screen for a page that isn't a known site.
-            DataAmzn(0) = DataAmznClear
+            DataAmzn(OPT_HUMAN) = DataAmznClear
             If 0 <= Index Then
                 ' The form is disabled while Site_GetSpecification runs synchronously. Refresh
                 ' paints the progress label first, because the message loop doesn't run until the
                 ' call returns.
                 Enabled = False
-                Aws_DispItem_Specification(0)
+                Aws_DispItem_Specification(OPT_HUMAN)
                 LabelProgress.Left = (ClientSize.Width - LabelProgress.Width) \ 2
                 LabelProgress.Visible = True
                 LabelNoItem.Visible = False
                 PanelBack.Refresh()
-                Site_GetSpecification(0, WebMain.Url.ToString)
+                Site_GetSpecification(OPT_HUMAN, WebMain.Url.ToString)
                 LabelProgress.Visible = False
                 LabelNoItem.Visible = True
                 Enabled = True
             End If
-            If TsButtonTimer.Checked = False Then : Aws_DispItem_Specification(0)
+            If TsButtonTimer.Checked = False Then : Aws_DispItem_Specification(OPT_HUMAN)
             End If
         End If
     End Sub

@@ -278,7 +278,7 @@ Partial Public Class FormMain
                 If CheckKeyPress(Keys.Shift) Then Exit Sub              'SHIFTが押されたならば通常の終了チェック。(強制終了へ)
 
                 Tray.Visible = True                                     '表示
-                Tray.Icon = TrayIcon(0)                                 '通常
+                Tray.Icon = TrayIcon(ENUM_TRAY_MODE.WATCH)                                 '通常
                 Tray.Text = "TalveBex[監視中]"
                 Tray.ShowBalloonTip(5, "TalveBex", "タスクトレイで監視を継続しています。", ToolTipIcon.Info)
 
@@ -378,8 +378,8 @@ Partial Public Class FormMain
                             ' before the lookup.
                             If Not (U Like "http*") Then U = ""
                             If Order_SetItemFromURL(U) Then
-                                Call Aws_DispItem_Specification(0)
-                                If Shop_CheckCoveredSite(0) Then
+                                Call Aws_DispItem_Specification(OPT_HUMAN)
+                                If Shop_CheckCoveredSite(OPT_HUMAN) Then
                                     Call Order_DispReady()
                                 End If
                             Else
@@ -523,10 +523,10 @@ Partial Public Class FormMain
         Dim P As String
 
         'D.Programが0なのは常にアマゾン
-        P = DataAmzn(0).AffiliateUrl
+        P = DataAmzn(OPT_HUMAN).AffiliateUrl
 
         '無ければ詳細より
-        If (P = "") Then P = DataAmzn(0).DetailPageURL
+        If (P = "") Then P = DataAmzn(OPT_HUMAN).DetailPageURL
 
         'ブラウザで起動する。
         Call Browser_OpenByExternal(OptBrowser, P)
@@ -607,8 +607,8 @@ Partial Public Class FormMain
             Me.Enabled = False
 
             If Order_SetItemFromURL(e.Data.GetData(DataFormats.Text).ToString) Then
-                Call Aws_DispItem_Specification(0)
-                If Shop_CheckCoveredSite(0) Then     '範囲外サイトならば操作しない(IDだけは格上げ)
+                Call Aws_DispItem_Specification(OPT_HUMAN)
+                If Shop_CheckCoveredSite(OPT_HUMAN) Then     '範囲外サイトならば操作しない(IDだけは格上げ)
                     Call Order_DispReady()
                 Else
                     MsgBox("この商品は対象外のサイトの商品です。TalveBexでは非対応です。", MsgBoxStyle.Exclamation)
@@ -643,7 +643,7 @@ Partial Public Class FormMain
             If (Row >= 0) AndAlso (UBound(ListTask) >= Row) Then
                 ' A nonzero Stock means the item is already in the cart, so an immediate order is
                 ' disabled.
-                If (ListTask(Row).Stock <> 0) Then
+                If (ListTask(Row).Stock <> STOCK.ORDER_POSSIBLE) Then
                     MenuItemJustOrder.Enabled = False               'カートインされている場合には即注文は全件OFF
                 Else
                     MenuItemJustOrder.Enabled = True

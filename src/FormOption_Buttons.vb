@@ -226,11 +226,11 @@ Partial Public Class FormOption
         'URLに商品を入れて、カートを呼ぶ
         Url = Get_PrimitiveUrl(Url)
 
-        ' Slot 3 is used for both the lookup and the stock read, so the two indexes must stay
+        ' The test slot is used for both the lookup and the stock read, so the two indexes must stay
         ' equal.
-        If Site_GetSpecification(3, Url) = True Then
+        If Site_GetSpecification(Access.SLOT.TEST, Url) = True Then
             '在庫があるか
-            If DataAmzn(3).Availability = Order.STOCK.ORDER_POSSIBLE Then
+            If DataAmzn(Access.SLOT.TEST).Availability = Order.STOCK.ORDER_POSSIBLE Then
                 'OK
             Else
                 MsgBox("このURLは、在庫がないため注文テストに使用できません。在庫がある商品のページをご利用下さい。", MsgBoxStyle.Exclamation)

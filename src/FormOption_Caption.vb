@@ -21,7 +21,7 @@ Partial Public Class FormOption
 
         ' Set before Close so it is already True when the closing events run.
         IsRemove = True
-        Dim i As Integer = Order_ListGetNumber(TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).Name, DataAmzn(1).DetailPageURL)
+        Dim i As Integer = Order_ListGetNumber(TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).Name, DataAmzn(OPT_CHECK).DetailPageURL)
         If i <> -1 Then Call Order.Order_ListRemove(i, True)
 
         Me.Close()
@@ -86,7 +86,7 @@ Partial Public Class FormOption
             ' For j = 3 it holds row i's background, edited through column 4. ToWin32 stores the
             ' colour in BGR order, so Color.Red saves as 255.
             For j As Integer = 0 To 3
-                If j <> 3 Then
+                If j <> GRID_COLOR.BACK Then
                     OptColor(i, j) = ColorTranslator.ToWin32(GridColor(j + 1, i).Style.ForeColor)
                 Else
                     OptColor(i, j) = ColorTranslator.ToWin32(GridColor.Rows.Item(i).DefaultCellStyle.BackColor)
@@ -160,7 +160,7 @@ Partial Public Class FormOption
         OptSevenPW = Trim(TextSevenPW.Text)
         ' TextTestPage indexes are fixed per site: 0 Omni7, 1 to 3 Rakuten books/ichiba/bic, 4
         ' Amazon.
-        OptSevenTestPage = Trim(TextTestPage(0).Text)
+        OptSevenTestPage = Trim(TextTestPage(TalveBex.Site.CONTROL_INDEX.SEVEN).Text)
         ' The timeout is computed by SiteOrder.Adjust_Timeout for this site's control index, not
         ' read from a text box here.
         OptSevenTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.SEVEN)
@@ -177,9 +177,9 @@ Partial Public Class FormOption
         Next j
         OptRakutenFreeText = TextRakutenFreeText.Text
         OptRakutenExt = CheckRakutenExt.Checked
-        OptRakutenBooksTestPage = Trim(TextTestPage(1).Text)
-        OptRakutenIchibaTestPage = Trim(TextTestPage(2).Text)
-        OptRakutenBicTestPage = Trim(TextTestPage(3).Text)
+        OptRakutenBooksTestPage = Trim(TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS).Text)
+        OptRakutenIchibaTestPage = Trim(TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_ICHIBA).Text)
+        OptRakutenBicTestPage = Trim(TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BIC).Text)
         ' All three Rakuten test pages share one timeout, taken from the RAKUTEN_BOOKS index.
         OptRakutenTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS)
         OptRakutenMethod = ComboMethod_Rakuten.SelectedIndex
@@ -188,7 +188,7 @@ Partial Public Class FormOption
         OptAmazonEMail = Trim(TextAmazonEMail.Text)
         OptAmazonPW = Trim(TextAmazonPW.Text)
         OptAmazonExt = CheckAmazonExt.Checked
-        OptAmazonTestPage = Trim(TextTestPage(4).Text)
+        OptAmazonTestPage = Trim(TextTestPage(TalveBex.Site.CONTROL_INDEX.AMAZON).Text)
         OptAmazonTimeOut = SiteOrder.Adjust_Timeout(TalveBex.Site.CONTROL_INDEX.AMAZON)
         OptAmazonMethod = ComboMethod_Amazon.SelectedIndex
 
@@ -313,7 +313,7 @@ Partial Public Class FormOption
     Private Sub ButtonBrowse_Click(sender As Object, e As EventArgs) Handles ButtonBrowse.Click
 
         ' Only AffiliateUrl is opened here.
-        Dim url As String = DataAmzn(1).AffiliateUrl
+        Dim url As String = DataAmzn(OPT_CHECK).AffiliateUrl
         Call MySys.Browser_OpenByExternal(OptBrowser, url)
 
     End Sub
@@ -325,9 +325,9 @@ Partial Public Class FormOption
         Clipboard.SetText(LinkLabelUrl.Text, TextDataFormat.Text)
 
 
-        Dim url As String = DataAmzn(1).AffiliateUrl
+        Dim url As String = DataAmzn(OPT_CHECK).AffiliateUrl
         ' Falls back to the detail page when there is no affiliate URL.
-        If url = "" Then url = DataAmzn(1).DetailPageURL
+        If url = "" Then url = DataAmzn(OPT_CHECK).DetailPageURL
 
         Call MySys.Browser_OpenByExternal(OptBrowser, url)
 
@@ -388,12 +388,12 @@ Partial Public Class FormOption
             End If
         Next i
 
-        If Action_Idx = 2 And Not OptFlagWarning Then
-            ' Answering No checks RadioAction(0), which re-enters this handler with index 0 and
+        If Action_Idx = ACTION.AUTO And Not OptFlagWarning Then
+            ' Answering No checks RadioAction(ACTION.MESSAGE), which re-enters this handler with index 0 and
             ' applies the browser-action layout. Exit Sub stops this call from overwriting that
             ' layout.
             If MsgBox("このアクションを設定すると、条件成立時に本当に注文してしまいます。宜しいですか？", vbQuestion + vbYesNo) = vbNo Then
-                RadioAction(0).Checked = True
+                RadioAction(ACTION.MESSAGE).Checked = True
                 Exit Sub
             End If
             ' After the first Yes, choosing action 2 again does not ask while OptFlagWarning stays
@@ -402,7 +402,7 @@ Partial Public Class FormOption
         End If
 
         Select Case Action_Idx
-            Case 1 'メールを送信
+            Case ACTION.MAIL 'メールを送信
                 ButtonToSetBrowser.Enabled = False
                 PictureToSetBrowser.Visible = False
                 ButtonToSetMail.Enabled = True
@@ -420,7 +420,7 @@ Partial Public Class FormOption
                 GroupChoice.Enabled = False
                 LabelChoice.Enabled = False
                 ButtonChoice.Enabled = False
-            Case 2 '発注し、メール
+            Case ACTION.AUTO '発注し、メール
                 ButtonToSetBrowser.Enabled = False
                 PictureToSetBrowser.Visible = False
                 ButtonToSetMail.Enabled = False
@@ -428,15 +428,15 @@ Partial Public Class FormOption
                 ButtonToSetAccount.Enabled = True
                 PictureToSetAccount.Visible = True
                 ' The quantity and times inputs are enabled only as far as the site's flags allow.
-                If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Or TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
+                If TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).FlagPossibleQuantSet Or TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).FlagPossibleTimesSet Then
                     GroupQuant.Enabled = True
                     LabelTotal.Enabled = True
-                    If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleQuantSet Then
+                    If TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).FlagPossibleQuantSet Then
                         UpDownQuant.Enabled = True
                         UpDownQuant.Enabled = True
                         LabelQuant.Enabled = True
                     End If
-                    If TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).FlagPossibleTimesSet Then
+                    If TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).FlagPossibleTimesSet Then
                         UpDownTimes.Enabled = True
                         UpDownTimes.Enabled = True
                         LabelTimes.Enabled = True
@@ -444,7 +444,7 @@ Partial Public Class FormOption
                 End If
 
                 ' A Choice starting with "<CHOICE>" enables the whole choice group.
-                If DataAmzn(1).Choice Like "<CHOICE>*" Then
+                If DataAmzn(OPT_CHECK).Choice Like "<CHOICE>*" Then
                     GroupChoice.Enabled = True
                     LabelChoice.Enabled = True
                     ButtonChoice.Enabled = True
@@ -456,7 +456,7 @@ Partial Public Class FormOption
 
                 ' InStr returns a position, so any match is non-zero and counts as True. Only the
                 ' group is enabled here; the label and button keep the state set above.
-                If InStr(1, DataAmzn(1).Choice, "<INVENTORY_ID>") Then GroupChoice.Enabled = True
+                If InStr(1, DataAmzn(OPT_CHECK).Choice, "<INVENTORY_ID>") Then GroupChoice.Enabled = True
                 Exit Sub
             Case Else
                 ButtonToSetBrowser.Enabled = True
@@ -513,7 +513,7 @@ Partial Public Class FormOption
 
         ' Sites are matched by their literal names. Any other site switches to the account tab
         ' without choosing a site page.
-        Select Case TalveBex.Site.DataSite(DataAmzn(1).SiteIndex).Name
+        Select Case TalveBex.Site.DataSite(DataAmzn(OPT_CHECK).SiteIndex).Name
             Case "オムニ７"
                 TabSite.SelectedTab = tpSEVEN
                 TextSevenUserID.Focus()
@@ -529,7 +529,7 @@ Partial Public Class FormOption
 
     Private Sub ButtonBrowseView_Click(sender As Object, e As EventArgs) Handles ButtonBrowseView.Click
 
-        Dim url As String = DataAmzn(1).AffiliateUrl
+        Dim url As String = DataAmzn(OPT_CHECK).AffiliateUrl
         ' This uses the main form's built-in browser, not the external one, then closes this
         ' dialog.
         My.Forms.FormMain.WebMain.Navigate(url)
@@ -661,14 +661,14 @@ Partial Public Class FormOption
             UpDownMaxConnections.Value = 6
             Call ButtonUserAgentDefault_Click(Nothing, Nothing)
 
-            RadioTourStyle(1).Checked = True
+            RadioTourStyle(TOUR_STYLE.COMPACT).Checked = True
             CheckProxyUse.Checked = False
             TextProxyAdrs.Text = "proxy.xxxx.xx.jp"
             TextProxyPort.Text = "8080"
 
             TextSevenUserID.Text = "test@xxxxx.co.jp"
             TextSevenPW.Text = "*******"
-            TextTestPage(0).Text = "https://www.7netshopping.jp/game/detail/-/accd/2101871603/subno/1"
+            TextTestPage(TalveBex.Site.CONTROL_INDEX.SEVEN).Text = "https://www.7netshopping.jp/game/detail/-/accd/2101871603/subno/1"
 
             ButtonSetPath.Enabled = True
         End If

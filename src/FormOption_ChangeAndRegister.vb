@@ -26,7 +26,7 @@ Partial Public Class FormOption
         MySys.Browser_OpenByExternal(Program.OptBrowser, "http://www.cybersyndrome.net/")
     End Sub
     Private Sub ButtonGetProxyIE_Click(sender As Object, e As EventArgs) Handles ButtonGetProxyIE.Click
-        Dim StrAdrs() As String = Split(MyReg.RegistryGet_SZ(&H80000001UI, "Software\Microsoft\Windows\CurrentVersion\Internet Settings", "ProxyServer", False), ":")
+        Dim StrAdrs() As String = Split(MyReg.RegistryGet_SZ(MyReg.HKEY_CURRENT_USER, "Software\Microsoft\Windows\CurrentVersion\Internet Settings", "ProxyServer", False), ":")
         TextProxyAdrs.Text = StrAdrs(0)
         If 1 <= UBound(StrAdrs) Then TextProxyPort.Text = StrAdrs(1) Else TextProxyPort.Text = ""
     End Sub
@@ -62,19 +62,19 @@ Partial Public Class FormOption
                 Program.OptRetry = CheckRetry.Checked AndAlso
                 Trim(Program.OptMaxConnections) = UpDownMaxConnections.Text AndAlso
                 MyWeb.UserAgent = TextUserAgent.Text AndAlso
-                Program.OptColor(0, 0) = ColorTranslator.ToWin32(GridColor(1, 0).Style.ForeColor) AndAlso
-                Program.OptColor(0, 1) = ColorTranslator.ToWin32(GridColor(2, 0).Style.ForeColor) AndAlso
-                Program.OptColor(0, 2) = ColorTranslator.ToWin32(GridColor(3, 0).Style.ForeColor) AndAlso
-                Program.OptColor(0, 3) = ColorTranslator.ToWin32(GridColor.Rows(0).DefaultCellStyle.BackColor) AndAlso
-                Program.OptColor(1, 0) = ColorTranslator.ToWin32(GridColor(1, 1).Style.ForeColor) AndAlso
-                Program.OptColor(1, 1) = ColorTranslator.ToWin32(GridColor(2, 1).Style.ForeColor) AndAlso
-                Program.OptColor(1, 2) = ColorTranslator.ToWin32(GridColor(3, 1).Style.ForeColor) AndAlso
-                Program.OptColor(1, 3) = ColorTranslator.ToWin32(GridColor.Rows(1).DefaultCellStyle.BackColor) AndAlso
+                Program.OptColor(0, GRID_COLOR.NORMAL) = ColorTranslator.ToWin32(GridColor(1, 0).Style.ForeColor) AndAlso
+                Program.OptColor(0, GRID_COLOR.TIME) = ColorTranslator.ToWin32(GridColor(2, 0).Style.ForeColor) AndAlso
+                Program.OptColor(0, GRID_COLOR.PRICE) = ColorTranslator.ToWin32(GridColor(3, 0).Style.ForeColor) AndAlso
+                Program.OptColor(0, GRID_COLOR.BACK) = ColorTranslator.ToWin32(GridColor.Rows(0).DefaultCellStyle.BackColor) AndAlso
+                Program.OptColor(1, GRID_COLOR.NORMAL) = ColorTranslator.ToWin32(GridColor(1, 1).Style.ForeColor) AndAlso
+                Program.OptColor(1, GRID_COLOR.TIME) = ColorTranslator.ToWin32(GridColor(2, 1).Style.ForeColor) AndAlso
+                Program.OptColor(1, GRID_COLOR.PRICE) = ColorTranslator.ToWin32(GridColor(3, 1).Style.ForeColor) AndAlso
+                Program.OptColor(1, GRID_COLOR.BACK) = ColorTranslator.ToWin32(GridColor.Rows(1).DefaultCellStyle.BackColor) AndAlso
                 Program.OptSevenUserID = TextSevenUserID.Text AndAlso
                 Program.OptSevenPW = TextSevenPW.Text AndAlso
-                Program.OptSevenTestPage = TextTestPage(0).Text AndAlso
+                Program.OptSevenTestPage = TextTestPage(TalveBex.Site.CONTROL_INDEX.SEVEN).Text AndAlso
                 Program.OptSevenCartEmpty = CheckSevenCartEmpty.Checked AndAlso
-                Trim(Program.OptSevenTimeOut \ 1000) = UpDownTimeOut(0).Text AndAlso
+                Trim(Program.OptSevenTimeOut \ 1000) = UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.SEVEN).Text AndAlso
                 Program.OptSevenMethod = ComboMethod_Seven.SelectedIndex AndAlso
                 Program.OptRakutenUserID = TextRakutenUserID.Text AndAlso
                 Program.OptRakutenPW = TextRakutenPW.Text AndAlso
@@ -85,16 +85,16 @@ Partial Public Class FormOption
                 Program.OptRakutenFreeText = TextRakutenFreeText.Text AndAlso
                 Program.OptRakutenExt = CheckRakutenExt.Checked AndAlso
                 Program.OptRakutenCartEmpty = CheckRakutenCartEmpty.Checked AndAlso
-                Program.OptRakutenBooksTestPage = TextTestPage(1).Text AndAlso
-                Program.OptRakutenIchibaTestPage = TextTestPage(2).Text AndAlso
-                Program.OptRakutenBicTestPage = TextTestPage(3).Text AndAlso
-                Trim(Program.OptRakutenTimeOut \ 1000) = UpDownTimeOut(1).Text AndAlso
+                Program.OptRakutenBooksTestPage = TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS).Text AndAlso
+                Program.OptRakutenIchibaTestPage = TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_ICHIBA).Text AndAlso
+                Program.OptRakutenBicTestPage = TextTestPage(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BIC).Text AndAlso
+                Trim(Program.OptRakutenTimeOut \ 1000) = UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.RAKUTEN_BOOKS).Text AndAlso
                 Program.OptRakutenMethod = ComboMethod_Rakuten.SelectedIndex AndAlso
                 Program.OptAmazonEMail = TextAmazonEMail.Text AndAlso
                 Program.OptAmazonPW = TextAmazonPW.Text AndAlso
                 Program.OptAmazonExt = CheckAmazonExt.Checked AndAlso
-                Program.OptAmazonTestPage = TextTestPage(4).Text AndAlso
-                Trim(Program.OptAmazonTimeOut \ 1000) = UpDownTimeOut(4).Text AndAlso
+                Program.OptAmazonTestPage = TextTestPage(TalveBex.Site.CONTROL_INDEX.AMAZON).Text AndAlso
+                Trim(Program.OptAmazonTimeOut \ 1000) = UpDownTimeOut(TalveBex.Site.CONTROL_INDEX.AMAZON).Text AndAlso
                 Program.OptAmazonMethod = ComboMethod_Amazon.SelectedIndex AndAlso
                 Program.OptBicTestPage = TextTestPage_BicCamera.Text AndAlso
                 Program.OptYodobashiTestPage = TextTestPage_YodobashiCamera.Text AndAlso
@@ -112,8 +112,8 @@ Partial Public Class FormOption
 #End Region
 #Region "登録"
     Public Function TaskRegister() As Boolean
-        If RadioAction(1).Checked Then
-            ' Mail sending (RadioAction(1)) needs server, recipient and sender. If any is empty,
+        If RadioAction(ACTION.MAIL).Checked Then
+            ' Mail sending needs server, recipient and sender. If any is empty,
             ' nothing is applied or registered.
             If TextMailSMTP.Text = "" Or TextMailToAddress.Text = "" Or TextMailFrAddress.Text = "" Then
                 MsgBox("メール送信が選択されましたが、メールの設定がされていません。" & vbNewLine & "「メール設定」ボタンを押して設定してください。", MsgBoxStyle.Exclamation)
@@ -126,12 +126,12 @@ Partial Public Class FormOption
         FormMain.TimerTour.Enabled = False
         ' A task is identified by site name plus detail page URL. -1 means it is not yet in the
         ' list.
-        Dim IndexTask As Integer = Order.Order_ListGetNumber(TalveBex.Site.DataSite(Access.DataAmzn(1).SiteIndex).Name, Access.DataAmzn(1).DetailPageURL)
+        Dim IndexTask As Integer = Order.Order_ListGetNumber(TalveBex.Site.DataSite(Access.DataAmzn(OPT_CHECK).SiteIndex).Name, Access.DataAmzn(OPT_CHECK).DetailPageURL)
         If IndexTask = -1 Then
             If IsNothing(Order.ListTask) = False Then
                 ' A Nothing list counts as empty. UBound + 1 is the task count, so registration
                 ' stops once 10000 tasks exist.
-                If 10000 <= UBound(Order.ListTask) + 1 Then MsgBox("タスク数が、最大数の " & 10000 & " 個を超えてしまう為、登録できません。どれか削除するか、他の注文が終わってから追加して下さい。", MsgBoxStyle.Exclamation) : Return False
+                If Order.LIMIT_TASK <= UBound(Order.ListTask) + 1 Then MsgBox("タスク数が、最大数の " & Order.LIMIT_TASK & " 個を超えてしまう為、登録できません。どれか削除するか、他の注文が終わってから追加して下さい。", MsgBoxStyle.Exclamation) : Return False
             End If
             ' A new task goes after the last grid row.
             Order.Order_ListAdd(FormMain.GridTask.RowCount)

@@ -58,14 +58,14 @@ Partial Public Class FormOption
             ' and n = 3 colours the row background. Columns are addressed by index here but by
             ' name above, so indexes 1..3 must stay the columns whose tooltips promise a text
             ' colour.
-            GridColor.Item(1, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, 0)) _
-            : GridColor.Item(2, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, 1)) _
-            : GridColor.Item(3, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, 2)) _
-            : .Rows(0).DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(0, 3))
-            GridColor.Item(1, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, 0)) _
-            : GridColor.Item(2, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, 1)) _
-            : GridColor.Item(3, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, 2)) _
-            : .Rows(1).DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(1, 3))
+            GridColor.Item(1, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, GRID_COLOR.NORMAL)) _
+            : GridColor.Item(2, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, GRID_COLOR.TIME)) _
+            : GridColor.Item(3, 0).Style.ForeColor = ColorTranslator.FromWin32(OptColor(0, GRID_COLOR.PRICE)) _
+            : .Rows(0).DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(0, GRID_COLOR.BACK))
+            GridColor.Item(1, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, GRID_COLOR.NORMAL)) _
+            : GridColor.Item(2, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, GRID_COLOR.TIME)) _
+            : GridColor.Item(3, 1).Style.ForeColor = ColorTranslator.FromWin32(OptColor(1, GRID_COLOR.PRICE)) _
+            : .Rows(1).DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(1, GRID_COLOR.BACK))
         End With
 
         '効果音設定

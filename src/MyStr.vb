@@ -29,7 +29,7 @@ Module MyStr
                               Optional Lump_As As String = "(",
                               Optional Lump_Bs As String = ")",
                               Optional ByRef Offset As Integer = 1) As String()
-        Dim Tok(2047) As String
+        Dim Tok(MAX_TOKEN - 1) As String
         Dim Num As Integer
         '文字列が区切り文字にヒットしない場合
         Dim U As Integer
@@ -45,7 +45,7 @@ Module MyStr
 
         '文字列から区切り文字を抽出（１文字である場合）
         If Len(Dlm) = 1 AndAlso Lump_As & Lump_Bs = "" Then
-            For Num = 0 To 2047
+            For Num = 0 To MAX_TOKEN - 1
                 If 0 <> InStr(1, St, Dlm) Then
                     Tok(Num) = Trim(Left(St, InStr(1, St, Dlm) - 1))
                     St = Right(St, Len(St) - InStr(1, St, Dlm))

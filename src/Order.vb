@@ -133,7 +133,7 @@ Module Order
         Dim IndexList(UBound(ListTask)) As Long                                 ' ソート用秒数リスト
         For Num As Integer = 0 To UBound(ListTask)                             ' 有効なタスクだけ、前回巡回からの経過秒を入れる
             With ListTask(Num)
-                If .Status = 1 Then
+                If .Status = STATUS.TOUR Then
                     IndexList(Num) = .Interval - DateDiff("s", .LastTime, Now)
                 Else
                     IndexList(Num) = Long.MaxValue
@@ -253,12 +253,12 @@ Module Order
                                     End If
 
                                     If FormMain.Tray.Icon IsNot Nothing Then
-                                        FormMain.Tray.Icon = TrayIcon(4)
+                                        FormMain.Tray.Icon = TrayIcon(ENUM_TRAY_MODE.FAILURE)
                                         FormMain.Tray.Text = "TalveBex[失敗注文あり]"
                                     End If
                                 Else
                                     If FormMain.Tray.Icon IsNot Nothing Then
-                                        FormMain.Tray.Icon = TrayIcon(2)
+                                        FormMain.Tray.Icon = TrayIcon(ENUM_TRAY_MODE.SUCCESS)
                                         FormMain.Tray.Text = "TalveBex[成功注文あり]"
                                     End If
                                 End If
@@ -375,7 +375,7 @@ Module Order
     Public Sub Order_TourEngine_SubLoopOut()
         FormMain.Enabled = True
         If Not FormMain.Tray.Icon Is Nothing Then   ' Notify toolbar toltip
-            FormMain.Tray.Icon = TrayIcon(6)
+            FormMain.Tray.Icon = TrayIcon(ENUM_TRAY_MODE.HALT)
             FormMain.Tray.Text = "TalveBex[完了]"
         End If
     End Sub
@@ -461,7 +461,7 @@ Module Order
 
             Dim Mode As Boolean = FormMain.TsButtonConsole.Checked
             Select Case OptTourStyle
-                Case 0, 1
+                Case TOUR_STYLE.NORMAL, TOUR_STYLE.COMPACT
                     .SplitContainerMain.Visible = False
                     With .GridTask
                         .Parent = FormMain
@@ -469,21 +469,21 @@ Module Order
                         .Location = FormMain.SplitContainerMain.Location
                         .BringToFront()
                     End With
-                    If OptTourStyle = 1 Then
+                    If OptTourStyle = TOUR_STYLE.COMPACT Then
                         BeforeCompact = .Height
                         BeforeCompactState = .WindowState
                         .WindowState = FormWindowState.Normal
-                        .Height = 225
+                        .Height = COMPACT_HEIGHT
                     End If
 
-                Case 2
+                Case TOUR_STYLE.CONSOLE
                     .TsButtonConsole.Checked = True
-                Case 3
+                Case TOUR_STYLE.WINDOW_SHADE
                     Window_Shade(FormMain, .TBar, .SBar, BackShade)
-                Case 4
+                Case TOUR_STYLE.MINIMIZE
                     FormMain.WindowState = FormWindowState.Minimized
-                Case 5
-                    FormMain.Tray.Icon = TrayIcon(0)
+                Case TOUR_STYLE.TASKTRAY
+                    FormMain.Tray.Icon = TrayIcon(ENUM_TRAY_MODE.WATCH)
                     FormMain.Tray.Text = "TalveBex[監視中]" & CntTask & " 個の入札タスクを監視中。"
                     FormMain.Tray.ShowBalloonTip(3000, "TalveBex", "タスクトレイで監視を継続しています。", ToolTipIcon.Info)
                     FormMain.Tray.Visible = True
@@ -561,16 +561,16 @@ Module Order
             Console_ChangeMode(BeforeConsole)
             .TsButtonConsole.Checked = BeforeConsole
             Select Case OptTourStyle
-                Case 0, 1                                                                       ' Tourモード復帰
+                Case TOUR_STYLE.NORMAL, TOUR_STYLE.COMPACT                                                                       ' Tourモード復帰
                     .SplitContainerMain.Visible = True
                     .GridTask.Parent = .SplitContainerMain.Panel1
 
-                    If OptTourStyle = 1 Then
+                    If OptTourStyle = TOUR_STYLE.COMPACT Then
                         .WindowState = BeforeCompactState
                         If .WindowState = FormWindowState.Normal Then .Height = BeforeCompact
                         Window_MoveInScreen(FormMain, Integer.MinValue, Integer.MinValue, Integer.MinValue, Integer.MinValue)
                     End If
-                Case 3
+                Case TOUR_STYLE.WINDOW_SHADE
                     If FormMain.Height = (.Height + (.TBar.Height + .SBar.Height) - .ClientSize.Height) Then
                         Window_Shade(FormMain, .TBar, .SBar, BackShade)                         ' ステータスバーを考慮
                     End If
@@ -899,9 +899,9 @@ ErrorHandle:
 
             If FormOption.LabelChoice.Text <> "未設定" Then .FlagStr = AddText(.FlagStr, "Choice=" & FormOption.LabelChoice.Text, ",")
 
-            If FormOption.RadioAction(0).Checked Then .Action = ACTION.MESSAGE
-            If FormOption.RadioAction(1).Checked Then .Action = ACTION.MAIL
-            If FormOption.RadioAction(2).Checked Then .Action = ACTION.AUTO
+            If FormOption.RadioAction(ACTION.MESSAGE).Checked Then .Action = ACTION.MESSAGE
+            If FormOption.RadioAction(ACTION.MAIL).Checked Then .Action = ACTION.MAIL
+            If FormOption.RadioAction(ACTION.AUTO).Checked Then .Action = ACTION.AUTO
 
             .Alarm = FormOption.CheckAlarm.Checked
             .UsePeriod = FormOption.CheckUsePeriod.Checked
@@ -1337,10 +1337,10 @@ ErrorHandle:
             End Select
             .Cells("tINTERVAL").ToolTipText = ToolTipText
 
-            .DefaultCellStyle.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 0))
-            .DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 3))
-            .Cells("tCOUNT").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 1))
-            .Cells("tPRICE").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), 2))
+            .DefaultCellStyle.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), GRID_COLOR.NORMAL))
+            .DefaultCellStyle.BackColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), GRID_COLOR.BACK))
+            .Cells("tCOUNT").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), GRID_COLOR.TIME))
+            .Cells("tPRICE").Style.ForeColor = ColorTranslator.FromWin32(OptColor(If(ThisTask.Enabled, 0, 1), GRID_COLOR.PRICE))
         End With
         If FlgVis Then FormMain.GridTask.Visible = True
         If FlgCur Then Order_DispTaskCursor(Tsk)
@@ -1396,7 +1396,7 @@ ErrorHandle:
         FormOption.UpDownQuant.Value = 1
         FormOption.UpDownTimes.Value = 1
         FormOption.RadioInterval(3).Checked = True
-        FormOption.RadioAction(0).Checked = True
+        FormOption.RadioAction(ACTION.MESSAGE).Checked = True
         FormOption.RadioAction_CheckedChanged(Nothing, Nothing)
         FormOption.CheckAlarm.Checked = True
 
@@ -1556,7 +1556,7 @@ ErrorHandle:
             FormOption.LabelTitle.Text = .ItemName
             FormOption.LinkLabelUrl.Text = .DetailPageURL
             FormOption.ToolTipOption.SetToolTip(FormOption.LinkLabelUrl, .DetailPageURL)
-            FormOption.LabelAvailability.Text = If(.Availability = 0, "○現在注文可能", "×現在注文不可")
+            FormOption.LabelAvailability.Text = If(.Availability = STOCK.ORDER_POSSIBLE, "○現在注文可能", "×現在注文不可")
             FormOption.LabelPriceAmazon.Text = If(CDec(0) <= .Price, Format(.Price, "#,##0 円"), "---")
 
             Dim TimeSaleStart As String = If((.TimeSale(0) <> Nothing), Format(.TimeSale(0), "yyyy/MM/dd HH:mm"), "")

@@ -344,7 +344,7 @@ Module Program
         OptRetry = MyCom.InitialGetBool("OPTION", "RETRY", True, FileNameINI)
         ' The value is clamped to 0 to TOUR_STYLE.MAX - 1, which is 0 to 5; a stored 9 becomes 5.
         ' The default 2 is CONSOLE.
-        OptTourStyle = MyMat.Get_InScope(MyCom.InitialGetInt("OPTION", "TOUR STYLE", 2, FileNameINI), 0, TOUR_STYLE.MAX - 1)
+        OptTourStyle = MyMat.Get_InScope(MyCom.InitialGetInt("OPTION", "TOUR STYLE", TOUR_STYLE.CONSOLE, FileNameINI), 0, TOUR_STYLE.MAX - 1)
         OptSound = Trim(MyCom.InitialGet("OPTION", "SOUND", MyCom.AppPath & "\入荷通知.wav", FileNameINI))
         OptSoundSuccess = Trim(MyCom.InitialGet("OPTION", "SOUND SUCCESS", MyCom.AppPath & "\注文成功.wav", FileNameINI))
         OptSoundAuth = Trim(MyCom.InitialGet("OPTION", "SOUND AUTH", MyCom.AppPath & "\画像認証.wav", FileNameINI))
@@ -389,7 +389,7 @@ Module Program
         OptSevenPW = MyStr.DecryptString(MyCom.InitialGet("ACCOUNT", "SEVEN PASSWORD", "", FileNameINI), If(FlagImport, "", "SevenPassword"))
         OptSevenTestPage = MyCom.InitialGet("ACCOUNT", "SEVEN TESTPAGE", "", FileNameINI)
         OptSevenTimeOut = MyCom.InitialGetInt("ACCOUNT", "SEVEN TIMEOUT", LIMIT_TIMEOUT_SEVEN, FileNameINI)
-        OptSevenMethod = MyCom.InitialGetInt("ACCOUNT", "SEVEN METHOD", 2, FileNameINI)
+        OptSevenMethod = MyCom.InitialGetInt("ACCOUNT", "SEVEN METHOD", CHECK_METHOD.DLL, FileNameINI)
         OptSevenCartEmpty = MyCom.InitialGetBool("ACCOUNT", "SEVEN CART EMPTY", True, FileNameINI)
 
         OptRakutenUserID = MyStr.DecryptString(MyCom.InitialGet("ACCOUNT", "RAKUTEN USER ID", "", FileNameINI), If(FlagImport, "", "RakutenBooksUserID"))
@@ -404,7 +404,7 @@ Module Program
         OptRakutenIchibaTestPage = MyCom.InitialGet("ACCOUNT", "RAKUTEN ICHIBA TESTPAGE", "", FileNameINI)
         OptRakutenBicTestPage = MyCom.InitialGet("ACCOUNT", "RAKUTEN BIC TESTPAGE", "", FileNameINI)
         OptRakutenTimeOut = MyCom.InitialGetInt("ACCOUNT", "RAKUTEN TIMEOUT", LIMIT_TIMEOUT_RAKUTEN, FileNameINI)
-        OptRakutenMethod = MyCom.InitialGetInt("ACCOUNT", "RAKUTEN METHOD", 0, FileNameINI)
+        OptRakutenMethod = MyCom.InitialGetInt("ACCOUNT", "RAKUTEN METHOD", CHECK_METHOD.MSXML_GET, FileNameINI)
         OptRakutenCartEmpty = MyCom.InitialGetBool("ACCOUNT", "RAKUTEN CART EMPTY", False, FileNameINI)
 
         OptAmazonEMail = MyStr.DecryptString(MyCom.InitialGet("ACCOUNT", "AMAZON EMAIL", "", FileNameINI), "AmazonEMail")
@@ -412,7 +412,7 @@ Module Program
         OptAmazonExt = MyCom.InitialGetBool("ACCOUNT", "AMAZON EXT", False, FileNameINI)
         OptAmazonTestPage = MyCom.InitialGet("ACCOUNT", "AMAZON TESTPAGE", "", FileNameINI)
         OptAmazonTimeOut = MyCom.InitialGetInt("ACCOUNT", "AMAZON TIMEOUT", LIMIT_TIMEOUT_AMAZON, FileNameINI)
-        OptAmazonMethod = MyCom.InitialGetInt("ACCOUNT", "AMAZON METHOD", 0, FileNameINI)
+        OptAmazonMethod = MyCom.InitialGetInt("ACCOUNT", "AMAZON METHOD", CHECK_METHOD.MSXML_GET, FileNameINI)
 
         OptBicTestPage = MyCom.InitialGet("ACCOUNT", "BIC TESTPAGE", "", FileNameINI)
         ' The Bic e-mail and password come from EXTRA.INI beside the exe, not from FileNameINI. An

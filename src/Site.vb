@@ -624,13 +624,13 @@ Module Site
 
                 Select Case Chk
                     Case CHECK_METHOD.MSXML_GET
-                        bytResponse = MyMSX.Download_ByMSXML2(Url, "GET", True, 10000)
+                        bytResponse = MyMSX.Download_ByMSXML2(Url, "GET", True, LIMIT_TIMEOUT_CHECK)
                     Case CHECK_METHOD.SERVER_GET
-                        bytResponse = MyMSX.Download_ByServerXML(Url, "GET", True, 10000)
+                        bytResponse = MyMSX.Download_ByServerXML(Url, "GET", True, LIMIT_TIMEOUT_CHECK)
                     Case CHECK_METHOD.DLL 'ダウンロード
-                        bytResponse = MyWeb.Download_ByDLL(Url, "", 10000, False)
+                        bytResponse = MyWeb.Download_ByDLL(Url, "", LIMIT_TIMEOUT_CHECK, False)
                     Case CHECK_METHOD.INTERNAL
-                        bytResponse = MyWeb.DownLoad_ByHttpWebRequest(Url, 10000, Nothing, "Default", "", "")
+                        bytResponse = MyWeb.DownLoad_ByHttpWebRequest(Url, LIMIT_TIMEOUT_CHECK, Nothing, "Default", "", "")
                 End Select
                 If IsNothing(bytResponse) = False Then
                     '商品情報のダウンロード完了
@@ -666,7 +666,7 @@ Module Site
                             '時間の計算
 
                             'タイムセール開始時間の前の14秒以内にいたら抜ける
-                            If Nothing <> tmpTim(0) AndAlso Now < DateAdd(DateInterval.Second, -14, tmpTim(0)) Then
+                            If Nothing <> tmpTim(0) AndAlso Now < DateAdd(DateInterval.Second, -READY_TERM_TIMESALE, tmpTim(0)) Then
                                 tmpStc = STOCK.ORDER_IMPOSSIBLE
                             End If
 
