@@ -217,9 +217,7 @@ Module Access
         ' If the wait ran out while the document still had no body, the error is swallowed. The
         ' function then ends and returns Nothing instead of text.
         On Error Resume Next
-        Dim Doc_Body As HtmlElement = Doc.Body
-
-        Return Doc_Body.InnerHtml
+        Return Doc.Body.InnerHtml
 
 
     End Function
@@ -251,9 +249,7 @@ Module Access
         End If
 
         On Error Resume Next
-        Dim Doc_Body As HtmlElement = Doc.Body
-
-        Return Doc_Body.InnerHtml
+        Return Doc.Body.InnerHtml
 
 
     End Function

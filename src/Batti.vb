@@ -73,7 +73,7 @@ Module Batti
                 ' Only a whole number of 1 or more is accepted; decimals, zero and negative values end with WRONG_QUANT.
                 Dim QtyNum As Integer = 0
                 If Integer.TryParse(Qty, QtyNum) = False OrElse QtyNum <= 0 Then Exit_Batti(BATTI_ERROR.WRONG_QUANT)
-                .OrderQuant = CType(Qty, Integer)
+                .OrderQuant = QtyNum
             Else
                 .OrderQuant = 1
             End If

@@ -195,10 +195,10 @@ L_Exit:
             If InStr(1, LCase(e.Url), Banishies(BcListURL(Cnt), "I:,E:", ",")) Then
                 If Strings.Left(BcListURL(Cnt), 1) = "I" Then
                     WebMain.Navigate(e.Url)
-                    CType(e, System.ComponentModel.CancelEventArgs).Cancel = True
+                    e.Cancel = True
                 Else
                     MySys.Browser_OpenByExternal(OptBrowser, e.Url)
-                    CType(e, System.ComponentModel.CancelEventArgs).Cancel = True : Exit Sub
+                    e.Cancel = True : Exit Sub
                 End If
             End If
         Next

@@ -18,9 +18,7 @@ Partial Public Class FormMain
     'メインボタン
     Private Sub TBar_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles TBar.ItemClicked
 
-        Dim ClickedName As String = e.ClickedItem.Name
-
-        Select Case ClickedName
+        Select Case e.ClickedItem.Name
 
             '各種リンク
             Case "TsButtonWindowShade"

@@ -65,7 +65,6 @@ Partial Public Class FormOption
         Dim uaOld As String
         Dim restart As Boolean
 
-        Dim QuantUB As Integer
 
         '注文パターン設定
         For i As Integer = 0 To 5 Step 1
@@ -171,8 +170,7 @@ Partial Public Class FormOption
         OptRakutenPW = Trim(TextRakutenPW.Text)
         ' The loop bound comes from OptRakutenPayment, so ComboRakutenPayment needs at least that
         ' many entries.
-        QuantUB = UBound(OptRakutenPayment)
-        For j As Integer = 0 To QuantUB
+        For j As Integer = 0 To UBound(OptRakutenPayment)
             OptRakutenPayment(j) = ComboRakutenPayment(j).Text
         Next j
         OptRakutenFreeText = TextRakutenFreeText.Text

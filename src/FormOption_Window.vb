@@ -579,7 +579,7 @@ Partial Public Class FormOption
         ' Assigning Text here raises TextChanged again whenever the text changes, so
         ' MyStr.CorrectSecurityCode must return its input unchanged on a second pass, or this
         ' handler keeps re-entering itself.
-        o.Text = MyStr.CorrectSecurityCode(CType(sender, TextBox).Text)
+        o.Text = MyStr.CorrectSecurityCode(o.Text)
     End Sub
 
     ''フォーカスが当たった時にテキストを選択状態にする（１）_____________________________

@@ -298,8 +298,7 @@ Public Class FormSchedule
     'HELP
     Private Sub PictureHelp_Click(sender As Object, e As EventArgs) Handles PictureHelp.Click
 
-        Dim Path As String = ""
-        LaunchApplication_by_File("Explorer", "https://www.help-site.example" & Path, True, ProcessWindowStyle.Normal, False)
+        LaunchApplication_by_File("Explorer", "https://www.help-site.example", True, ProcessWindowStyle.Normal, False)
 
     End Sub
 

@@ -342,7 +342,7 @@ Module MyCom
 		Dim Mil As Integer
 
 		Ret = ""
-		Tim = CInt(Environment.TickCount - StartTimer)
+		Tim = Environment.TickCount - StartTimer
 		' Int truncates, so each unit is the remainder of the one above. For 3,723,004 ms the
 		' result is "1 時間 2 分 3 秒 4". Zero parts are left out, and a zero total gives "".
 		Hor = Int(Tim / 3600000)

@@ -7,7 +7,6 @@ Module MyPrc
 	''' runs.
 	''' </summary>
 	Public Function Process_GetID(Optional ByVal FileName As String="") As Integer
-		Dim Ent As System.Diagnostics.Process
 		Dim St() As System.Diagnostics.Process
 		
 	    St = System.Diagnostics.Process.GetProcessesByName(FileName)
@@ -16,8 +15,7 @@ Module MyPrc
 	    	Exit Function
 	    End If
 	    
-	    Ent = St(0)
-	    Process_GetID=Ent.Id
+	    Process_GetID=St(0).Id
 	End Function
 	
 	''' <summary>

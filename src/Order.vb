@@ -204,9 +204,9 @@ Module Order
 
                             Dim CheckPriceString As String = RemoveNotNumeric(DataAmzn(OPT_TEMP).Price)
                             Dim CheckPrice As Decimal = If(IsNumeric(CheckPriceString), CDec(CheckPriceString), Decimal.MaxValue)
-                            If ((CDec(.BuyPrice) = 0) _
-                            OrElse ((0 < CheckPrice) AndAlso (CheckPrice <= CDec(.BuyPrice))) _
-                            OrElse ((CDec(.BuyPrice) < 0) AndAlso (Math.Abs(CDec(.BuyPrice)) <= CheckPrice))) Then
+                            If ((.BuyPrice = 0) _
+                            OrElse ((0 < CheckPrice) AndAlso (CheckPrice <= .BuyPrice)) _
+                            OrElse ((.BuyPrice < 0) AndAlso (Math.Abs(.BuyPrice) <= CheckPrice))) Then
 
                                 ' 在庫あり
                                 If .Alarm = True Then                           ' 入荷により警告
@@ -636,10 +636,8 @@ Module Order
                     "ここをクリックして、商品ページを確認して下さい。</a></p>"
             End If
 
-            Dim MailFr As String = OptMailFrAddress
-            Dim MailTo As String = OptMailToAddress
             Dim CauseError As String = ""
-            MyMal.Send(OptMailSMTP, MailFr, MailTo, Subject, Body, OptMailUseSSL, "", Not OptMailIsText, CauseError)
+            MyMal.Send(OptMailSMTP, OptMailFrAddress, OptMailToAddress, Subject, Body, OptMailUseSSL, "", Not OptMailIsText, CauseError)
             If CauseError <> "" Then PrintL("MAIL ERROR : " & CauseError)
         End With
     End Sub
@@ -713,10 +711,8 @@ Module Order
 
             End If
 
-            Dim MailFr As String = OptMailFrAddress
-            Dim MailTo As String = OptMailToAddress
             Dim CauseError As String = ""
-            MyMal.Send(OptMailSMTP, MailFr, MailTo, Subject, Body, OptMailUseSSL, "", Not OptMailIsText, CauseError)
+            MyMal.Send(OptMailSMTP, OptMailFrAddress, OptMailToAddress, Subject, Body, OptMailUseSSL, "", Not OptMailIsText, CauseError)
             If CauseError <> "" Then PrintL("MAIL ERROR : " & CauseError)
         End If
     End Sub
@@ -1247,12 +1243,12 @@ ErrorHandle:
             .Cells("tTITLE").ToolTipText = ThisTask.Title
 
             .Cells("tPRICE").Value = If(CDec(0) <= ThisTask.Price,                        ' 現在の値段
-                CDec(ThisTask.Price),
+                ThisTask.Price,
                 "---")
             If ThisTask.Price < 0 Then ' 価格は未定です。
                 ToolTipText = "販売価格は不明です。"
             Else ' 価格は \～～～　です。
-                ToolTipText = "販売価格は、" & "\" & Format(CDec(ThisTask.Price), "#,##0")
+                ToolTipText = "販売価格は、" & "\" & Format(ThisTask.Price, "#,##0")
             End If
             .Cells("tPRICE").ToolTipText = ToolTipText
 

@@ -2180,15 +2180,13 @@ L0:
     ''' kept within Minimum..Maximum and written back, then multiplied by 1000. "30" gives 30000.
     ''' </summary>
     Public Function Adjust_Timeout(Idx As Site.CONTROL_INDEX) As Integer
-        Dim TimeOut As Integer
         With FormOption
             If IsNumeric(.UpDownTimeOut(Idx).Text) = False Then
                 .UpDownTimeOut(Idx).Text = .UpDownTimeOut(Idx).Minimum
             End If
             .UpDownTimeOut(Idx).Text = Get_InScope(CInt(.UpDownTimeOut(Idx).Text), CInt(.UpDownTimeOut(Idx).Minimum), CInt(.UpDownTimeOut(Idx).Maximum))
-            TimeOut = CInt(.UpDownTimeOut(Idx).Text) * 1000
+            Return CInt(.UpDownTimeOut(Idx).Text) * 1000
         End With
-        Return TimeOut
     End Function
 
     ''' <summary>
@@ -2215,10 +2213,8 @@ L0:
     ''' must be read before the action that navigates.
     ''' </summary>
     Public Function OrderWaitShift(ByRef ObjIE As WebBrowser, Bef As String, Optional TimeOutLimit As Integer = 15000) As String
-        Dim Html As String
         WebBrowser_WaitShift(ObjIE, Bef, TimeOutLimit)
-        Html = Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
-        Return Html
+        Return Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
     End Function
     ''' <summary>
     ''' Same wait as OrderWaitShift but always returns an empty string. Callers must read the
@@ -2233,19 +2229,15 @@ L0:
     ''' Waits for the given URL instead of a change away from one.
     ''' </summary>
     Public Function OrderWait(ByRef ObjIE As WebBrowser, Url As String, Optional TimeOutLimit As Integer = 15000) As String
-        Dim Html As String
         WebBrowser_WaitURL(ObjIE, Url, TimeOutLimit)
-        Html = Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
-        Return Html
+        Return Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
     End Function
 
     ''' <summary>
     ''' Waits for Mes to appear in the page, then returns the HTML.
     ''' </summary>
     Public Function OrderWaitWord(ObjIE As WebBrowser, Mes As String, Optional TimeOutLimit As Integer = 15000) As String
-        Dim Html As String
         WebBrowser_WaitWord(ObjIE, Mes, TimeOutLimit)
-        Html = Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
-        Return Html
+        Return Aws_OrderWaitAndGetHTML_for_Object(ObjIE, TimeOutLimit)
     End Function
 End Module

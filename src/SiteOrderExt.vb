@@ -105,8 +105,7 @@ Module SiteOrderExt
             ObjInput.SetAttribute("Value", Trim(OptBicPW))
             PrintC("o input password", True)
 
-            Dim nm As String = "TYPE,submit,ID,TMP-BTN-1"
-            ObjElement = GetElementByAttributesWait(ObjDoc, nm, TimeOut)
+            ObjElement = GetElementByAttributesWait(ObjDoc, "TYPE,submit,ID,TMP-BTN-1", TimeOut)
             If ObjElement Is Nothing Then
                 Cause = "ログインボタンがありません。"
                 PrintC("x Failure not found login button", True)
