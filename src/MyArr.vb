@@ -465,7 +465,7 @@ L0:
         If IsNothing(List) Then Return -1
         Return Array.IndexOf(List, Num)
     End Function
-    Public Function HaveLng(ByRef List() As Integer, ByVal Num As Integer) As Integer
+    Public Function HaveLng(ByRef List() As Long, ByVal Num As Long) As Integer
         If IsNothing(List) Then Return -1
         Return Array.IndexOf(List, Num)
     End Function

@@ -761,6 +761,7 @@ ErrHandler:
             'ストリームを開く
             Using stERead_0 As New System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                bf.Binder = New SafeTypeBinder
                 Dim obj As Object = bf.Deserialize(stERead_0)
                 stERead_0.Close()
                 Return obj
@@ -771,6 +772,7 @@ ErrHandler:
             Using stERead_0 As New System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Using stERead_1 As New System.IO.Compression.DeflateStream(stERead_0, System.IO.Compression.CompressionMode.Decompress)
                     Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                    bf.Binder = New SafeTypeBinder
                     obj = bf.Deserialize(stERead_1)
                     stERead_1.Close()
                 End Using
@@ -779,6 +781,20 @@ ErrHandler:
             Return obj
         End If
     End Function
+
+    '■ クラス：SafeTypeBinder
+    '──────────────────────────────────────────────
+    '・ファイルから戻すのは、このプログラムの型と、Cookie が使う System.Net・System.Collections などの型だけ
+    '　ほかの型は作らずに SerializationException にする
+    Public Class SafeTypeBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Dim Typ As Type = Type.GetType(typeName & ", " & assemblyName)
+            If Typ IsNot Nothing AndAlso (Typ.Assembly Is GetType(SafeTypeBinder).Assembly OrElse Typ Is GetType(Object) OrElse
+                    Typ Is GetType(Globalization.CompareInfo) OrElse Typ.Namespace = "System.Net" OrElse Typ.Namespace = "System.Collections") Then Return Typ
+            Throw New System.Runtime.Serialization.SerializationException(typeName & " はファイルから読み込めません。")
+        End Function
+    End Class
 
     '■ 関数　：SaveToBinaryFile
     '──────────────────────────────────────────────

@@ -123,13 +123,14 @@ Module MyGrd
 	End Sub
 
 	Public Sub Grid_SetPicture(Grd As DataGridView, x0 As Integer, y0 As Integer, Img As Image, Optional Alm As DataGridViewContentAlignment = DataGridViewContentAlignment.MiddleLeft)
-		Dim ImgCol As New DataGridViewImageColumn
-		' Setting the column Image makes Img the default picture for every cell in the column.
-		ImgCol.ValuesAreIcons = False 'Image=False  icon=True 
-		ImgCol.Image = Img
+		Dim ImgCel As New DataGridViewImageCell
+		' The cell at (x0, y0) is replaced by an image cell that shows Img with the alignment Alm.
+		ImgCel.ValueIsIcon = False 'Image=False  icon=True 
+		ImgCel.Value = Img
 		' Zoom scales the image to fit the cell but keeps its aspect ratio.
-		ImgCol.ImageLayout = DataGridViewImageCellLayout.Zoom 'Normal Stretch Zoom
-		Grd.Columns.Add(ImgCol)
+		ImgCel.ImageLayout = DataGridViewImageCellLayout.Zoom 'Normal Stretch Zoom
+		ImgCel.Style.Alignment = Alm
+		Grd(x0, y0) = ImgCel
 	End Sub
 
 	'列内の上下で重複した値のセルは罫線を表示しない
@@ -361,8 +362,8 @@ Module MyGrd
 				End If
 				For yy = y0 To y1
 					For xx = x0 To x1
-						' Every value is written inside double quotes, and Nothing becomes "".
-						st.Write("""" & CStr(Grd(xx, yy).Value) & """")
+						' Every value is written inside double quotes with its own quotes doubled, and Nothing becomes "".
+						st.Write("""" & Replace(CStr(Grd(xx, yy).Value), """", """""") & """")
 						If xx <> x1 Then
 							st.Write(Dlm)
 						End If

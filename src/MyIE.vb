@@ -894,12 +894,12 @@ L0:
     ''' </summary>
     ''' <param name="ObjDoc">HTMLDocument</param>
     ''' <param name="Tag">Tag</param>
-    ''' <param name="Typ">タグの指定,IHTMLInputKeysEvents←INPUT</param>
+    ''' <param name="Typ">DOMの型名(大文字),HTMLINPUTELEMENT←INPUT</param>
     ''' <returns>得られないときNothing</returns>
     Public Function GetElementByTagType(ByRef ObjDoc As HtmlDocument, ByVal Tag As String, ByVal Typ As String) As HtmlElement
         For Each Elm As HtmlElement In ObjDoc.All
             If StrConv(Elm.TagName, vbUpperCase) = Tag AndAlso
-                StrConv(Elm.GetType.ToString, vbUpperCase) = Typ Then Return Elm
+                StrConv(TypeName(Elm.DomElement), vbUpperCase) = Typ Then Return Elm
         Next
         Return Nothing
     End Function

@@ -740,6 +740,7 @@ Module Order
                 Select Case VerNum
                     Case 0 To Long.MaxValue
                         Dim BinFormat As New BinaryFormatter()
+                        BinFormat.Binder = New SafeTypeBinder
                         ListTask = CType(BinFormat.Deserialize(FileCheck), TYPE_TASK())
                 End Select
 
